@@ -292,7 +292,7 @@ ErrorHandler:
             If MsgBox("Richiesto codice di attivazione valido." & Chr(13) & _
             "Si dispone del codice d'attivazione?", vbYesNo) = vbYes Then
                 objConnection.Close()
-                InsSbloccoDEMO.MdiParent = Me
+                InsSbloccoDEMO.MdiParent = Principale
                 InsSbloccoDEMO.Show()
                 InsSbloccoDEMO.Close()
                 objConnection.Open()

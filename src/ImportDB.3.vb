@@ -6,7 +6,7 @@ Imports MySql.Data.MySqlClient
 Partial Public Class ImportDB
     Inherits System.Windows.Forms.Form
 
-    Private Sub sblocco()
+    Friend Sub sblocco()
         On Error GoTo Trap
         InsSbloccoDEMO.MdiParent = Principale
         InsSbloccoDEMO.Show()
@@ -128,6 +128,7 @@ Trap:
             Principale.ToolStripMenuItem48.Enabled = True
             Principale.ToolStripMenuItem51.Enabled = False
             Principale.ToolStripMenuItem52.Enabled = False
+            Principale.ToolStripMenuItem52.Visible = True
             Principale.ElencoUtentiToolStripMenuItem.Enabled = False
             sql = "SELECT Nome FROM Utente"
             Dim cmdn As OleDbCommand = New OleDbCommand(sql, objConnection)
@@ -196,14 +197,85 @@ Trap:
         ' error handler, so a failure in Open or in the DROP goes to the caller.
         Dim myConnectM As New MySqlConnection("Data Source=" & Principale.TextBoxiIndirizzo.Text & ";Database=" & Principale.TextBoxiDatabase.Text & ";User=" & Principale.TextBoxiUser.Text & ";Password=" & Principale.TextBoxiPassword.Text & ";Connect Timeout=30;")
         If myConnectM.State = ConnectionState.Closed Then myConnectM.Open()
-        ' A single DROP TABLE statement lists every table. The backticks quote each name as a
-        ' MySQL identifier.
-        Dim str As String = "DROP TABLE `StatisticheBilancio`,`StatisticheClienti`,`RicevuteFiscali`,`IntestazioneRicevutaFiscale`,`ContenutoRicevutaFiscale`,`Abbonamenti`,`ClienteRicevutaFiscale`,`ABBControlP`,`ABBControlS`,`AggiornamentiV`, `Allarme`, `Anagrafica`, `ARTIVA`, `ClienteDDT`, `ClienteFattura`, `ClienteFatturaR`, `ClienteOrdinazione`, `ClientePreventivo`, `ClienteRicevutaFiscale`, `Comuni`, `ContattiFornitori`, `ContenutoDDT`, `ContenutoFattura`, `ContenutoFatturaR`, `ContenutoOrdinazione`, `ContenutoPreventivo`, `ContenutoRicevutaFiscale`, `DatiDDT`, `DatiFatture`, `DatiHardware`, `DatiMail`, `DatiOrdinazione`, `DatiPreventivi`, `DatiSoftware`, `DDT`, `DettaglioLenteDX`, `DettaglioLenteSX`, `DettaglioMontatura`, `Dipendenti`, `Fatture`, `FattureR`, `Fornitori`, `TORVALIOOpzioni`, `IntestazioneDDT`, `IntestazioneFattura`, `IntestazioneFatturaR`, `IntestazioneOrdinazione`, `IntestazionePreventivi`, `IntestazioneRicevutaFiscale`, `IvaFatture`, `IvaFattureR`, `IvaOrdinazioni`, `IvaPreventivi`, `IvaRicFisc`, `LentineScheda`, `LentiOcchialiDX`, `LentiOcchialiSX`, `Listini`, `ListiniV`, `Magazzino`, `Materiale`, `Merce`, `Misura`, `Montature`, `Movimenti`, `Occhiali`, `Operazioni`, `OpzioniIva`, `Ordinazioni`, `Pagamento`, `PermessoListini`, `Preventivi`, `Privacy`, `Rappresentanti`, `ReteOnLine`, `RicevuteFiscali`, `Scadenzario`, `Scheda21Punti`, `ScontiFornitori`, `SetPointFidelity`, `SMTP`, `StatCli`, `TABAGG`, `TabCodaCaricoCodBar`, `TabCodaStampaCodBar`, `Table01`, `Table02`, `Table03`, `Table03RF`, `Table04`, `Table05`, `Table06`, `Table07`, `Table08`, `Table09`, `Table10`, `Table11`, `Table12`, `Table13`, `Table14`, `Table15`, `Table16`, `Table17`, `Table18`, `Table19`, `Table20`, `TABNumeroV`, `TabPrivacy`, `TessereFidelity`, `Utente`, `Utente2`, `Visite`;"
+        ' A single DROP TABLE statement lists every table once; IF EXISTS lets it run on a server
+        ' that lacks some of them. The backticks quote each name as a MySQL identifier.
+        Dim str As String = "DROP TABLE IF EXISTS `StatisticheBilancio`,`StatisticheClienti`,`RicevuteFiscali`,`IntestazioneRicevutaFiscale`,`ContenutoRicevutaFiscale`,`Abbonamenti`,`ClienteRicevutaFiscale`,`ABBControlP`,`ABBControlS`,`AggiornamentiV`, `Allarme`, `Anagrafica`, `ARTIVA`, `ClienteDDT`, `ClienteFattura`, `ClienteFatturaR`, `ClienteOrdinazione`, `ClientePreventivo`, `Comuni`, `ContattiFornitori`, `ContenutoDDT`, `ContenutoFattura`, `ContenutoFatturaR`, `ContenutoOrdinazione`, `ContenutoPreventivo`, `DatiDDT`, `DatiFatture`, `DatiHardware`, `DatiMail`, `DatiOrdinazione`, `DatiPreventivi`, `DatiSoftware`, `DDT`, `DettaglioLenteDX`, `DettaglioLenteSX`, `DettaglioMontatura`, `Dipendenti`, `Fatture`, `FattureR`, `Fornitori`, `TORVALIOOpzioni`, `IntestazioneDDT`, `IntestazioneFattura`, `IntestazioneFatturaR`, `IntestazioneOrdinazione`, `IntestazionePreventivi`, `IvaFatture`, `IvaFattureR`, `IvaOrdinazioni`, `IvaPreventivi`, `IvaRicFisc`, `LentineScheda`, `LentiOcchialiDX`, `LentiOcchialiSX`, `Listini`, `ListiniV`, `Magazzino`, `Materiale`, `Merce`, `Misura`, `Montature`, `Movimenti`, `Occhiali`, `Operazioni`, `OpzioniIva`, `Ordinazioni`, `Pagamento`, `PermessoListini`, `Preventivi`, `Privacy`, `Rappresentanti`, `ReteOnLine`, `Scadenzario`, `Scheda21Punti`, `ScontiFornitori`, `SetPointFidelity`, `SMTP`, `StatCli`, `TABAGG`, `TabCodaCaricoCodBar`, `TabCodaStampaCodBar`, `Table01`, `Table02`, `Table03`, `Table03RF`, `Table04`, `Table05`, `Table06`, `Table07`, `Table08`, `Table09`, `Table10`, `Table11`, `Table12`, `Table13`, `Table14`, `Table15`, `Table16`, `Table17`, `Table18`, `Table19`, `Table20`, `TABNumeroV`, `TabPrivacy`, `TessereFidelity`, `Utente`, `Utente2`, `Visite`;"
         Dim cmd1 As MySqlCommand = New MySqlCommand(str, myConnectM)
         Dim dat As MySqlDataAdapter
         ' ExecuteScalar only runs the statement here; a DROP returns no row.
         dat = cmd1.ExecuteScalar
         If myConnectM.State = ConnectionState.Open Then myConnectM.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Creates on the server every table that Elimina drops and that no i2Tab routine creates: those
+    ''' the code reads with their columns, the others with an ID only, for Adegua2 to complete.
+    ''' </summary>
+    Private Sub CREA2()
+        Dim myConnectM As New MySqlConnection("Data Source=" & Principale.TextBoxiIndirizzo.Text & ";Database=" & Principale.TextBoxiDatabase.Text & ";User=" & Principale.TextBoxiUser.Text & ";Password=" & Principale.TextBoxiPassword.Text & ";Connect Timeout=30;")
+        If myConnectM.State = ConnectionState.Closed Then myConnectM.Open()
+        Dim str As String = "create table AggiornamentiV (ID int primary key, Numero int);"
+        str += "create table DatiHardware (ID int primary key, CodiceHD VARCHAR(255));"
+        str += "create table DatiSoftware (ID int primary key, DataInstall VARCHAR(255), CodiceHD VARCHAR(255), Sblocco VARCHAR(255), Licenza int);"
+        str += "create table Materiale (ID INTEGER NOT NULL AUTO_INCREMENT primary key, Merce VARCHAR(255));"
+        str += "create table Operazioni (ID INTEGER NOT NULL AUTO_INCREMENT primary key, Data VARCHAR(255), Ora VARCHAR(255), Testo TEXT, Utente VARCHAR(255));"
+        str += "create table Table19 (ID INTEGER NOT NULL AUTO_INCREMENT primary key, CODICE VARCHAR(255), CampoA1 VARCHAR(255), CampoA2 VARCHAR(255),"
+        str += " CampoA3 VARCHAR(255), CampoA4 VARCHAR(255), CampoA5 VARCHAR(255), CampoA6 VARCHAR(255));"
+        str += "create table Utente (ID INTEGER NOT NULL AUTO_INCREMENT primary key, Nome VARCHAR(255), CF VARCHAR(255), Password VARCHAR(255), Ruolo VARCHAR(255), Attivo VARCHAR(255));"
+        str += "create table Utente2 (ID int primary key, Nome VARCHAR(255));"
+        Dim tabelle As String() = { _
+             "StatisticheBilancio", "StatisticheClienti", "Abbonamenti", "ABBControlP", "ABBControlS", _
+             "Anagrafica", "ARTIVA", "ClienteDDT", "ClienteFattura", "ClienteOrdinazione", _
+             "ClientePreventivo", "Comuni", "ContattiFornitori", "ContenutoDDT", "ContenutoFattura", _
+             "ContenutoOrdinazione", "ContenutoPreventivo", "DatiDDT", "DatiFatture", "DatiMail", _
+             "DatiOrdinazione", "DatiPreventivi", "DDT", "DettaglioLenteDX", "DettaglioLenteSX", _
+             "DettaglioMontatura", "Dipendenti", "Fatture", "Fornitori", "IntestazioneDDT", _
+             "IntestazioneFattura", "IntestazioneOrdinazione", "IntestazionePreventivi", "IvaFatture", _
+             "IvaFattureR", "IvaOrdinazioni", "IvaPreventivi", "IvaRicFisc", "LentineScheda", _
+             "LentiOcchialiDX", "LentiOcchialiSX", "Listini", "ListiniV", "Magazzino", "Merce", "Misura", _
+             "Montature", "Movimenti", "Occhiali", "OpzioniIva", "Ordinazioni", "Pagamento", _
+             "PermessoListini", "Preventivi", "Privacy", "Rappresentanti", "Scadenzario", "ScontiFornitori", _
+             "SetPointFidelity", "SMTP", "StatCli", "Table01", "Table02", "Table03", "Table04", "Table05", _
+             "Table06", "Table07", "Table08", "Table09", "Table10", "Table11", "Table12", "Table13", _
+             "Table14", "Table15", "Table16", "Table17", "Table18", "Table20", "Visite"}
+        For Each tabella As String In tabelle
+            str += "create table `" & tabella & "` (ID INTEGER NOT NULL AUTO_INCREMENT primary key);"
+        Next
+        Dim cmd1 As MySqlCommand = New MySqlCommand(str, myConnectM)
+        cmd1.ExecuteNonQuery()
+        If myConnectM.State = ConnectionState.Open Then myConnectM.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Brings the server tables to the current layout: each routine creates or alters its tables,
+    ''' and the ones that create a table run before those that alter it.
+    ''' </summary>
+    Private Sub Adegua2()
+        i2TabCodaStampaCodBar()
+        i2TabMaterialeDistinct()
+        i2TabTab03RF()
+        i2TabTab03RF2()
+        i2TORVALIOOpzioni()
+        i2Tab19Client()
+        i2TabPrivacy()
+        i2TabNumeroV()
+        i2TabAllarme()
+        i2TabAGG()
+        i2TabReteOnLine()
+        i2TabFattureR()
+        i2TabFattureR2()
+        i2TabFattureR3()
+        i2TabRicFisc()
+        i2TabOrdinazioni()
+        i2TabFornitori()
+        i2TabVisiteTI()
+        i2TabVisite()
+        i2TabScadenzario()
+        i2TabFatture()
+        i2TabFattPrez3()
+        i2TabLentineScheda()
+        i2Tab21Punti()
+        i2TabFidelity()
     End Sub
 
 End Class

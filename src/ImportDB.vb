@@ -320,7 +320,7 @@ errore:
     ''' Under On Error GoTo, the first failing check jumps to the handler and the remaining checks
     ''' do not run.
     ''' </summary>
-    Private Sub controlloIMPORT()
+    Friend Sub controlloIMPORT()
         On Error GoTo errore
         ControlloDB()
         assegnaDatiHardware()

@@ -24,6 +24,104 @@ Partial Public Class Principale
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents Timer2 As System.Windows.Forms.Timer
     Public WithEvents TCP00 As System.Net.WebClient
+    Public OneSave As Integer
+
+    Private Declare Function InternetGetConnectedState Lib "wininet.dll" (ByRef lpdwFlags As Integer, ByVal dwReserved As Integer) As Boolean
+
+    Private Sub Principale_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim impostazioni = ConfigurationManager.AppSettings
+        TextBox5.Text = Application.StartupPath & "\Database.mdb"
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        TCP00 = New WebClient()
+        TextBoxiSystem.Text = impostazioni("iSystem")
+        TextBoxiIndirizzo.Text = impostazioni("iIndirizzo")
+        TextBoxiDatabase.Text = impostazioni("iDatabase")
+        TextBoxiUser.Text = impostazioni("iUser")
+        TextBoxiPassword.Text = impostazioni("iPassword")
+        'Versione nella forma di 7 cifre che CercaAGG mostra: 6.1.05 diventa 1000105
+        Dim versione As Version = GetType(Principale).Assembly.GetName().Version
+        NumeroV = 1000000 + (versione.Major - 6) * 1000 + versione.Minor * 100 + versione.Build
+
+        'Controlli di avvio: se rifiutano chiudono ImportDB, e il programma termina
+        Dim controlli As New ImportDB
+        controlli.controlloIMPORT()
+        If controlli.IsDisposed Then
+            Me.Close()
+            Exit Sub
+        End If
+
+        TabNumeroAssistenza()
+        TabAGG()
+        TabAGGxAGG()
+        TabNumeroV()
+        Tab19ModuloMOD2()
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim cmd As OleDbCommand = New OleDbCommand("SELECT Numero FROM AggiornamentiV WHERE ID=1", objConnection)
+        NumeroVagg = cmd.ExecuteScalar
+        If objConnection.State = ConnectionState.Open Then objConnection.Close()
+        ProvaInternet()
+        ControlloSfondo()
+        ControlloMySql()
+        If TextBoxiSystem.Text = "1" And Not File.Exists(Application.StartupPath & "\mysqldump.exe") Then
+            ConnessioneInternet()
+            If Connessione And (StatoInternet = 81 Or StatoInternet = 18 Or StatoInternet = 82) And BackgroundWorker7.IsBusy = False Then
+                BackgroundWorker7.RunWorkerAsync()
+            End If
+        End If
+
+        GestioneToolStripMenuItem.Enabled = True
+        SituazioneUfficioToolStripMenuItem.Enabled = True
+        SituazionePraricheToolStripMenuItem.Enabled = True
+        TrasferimentoFileToolStripMenuItem.Enabled = True
+        DatiInterniToolStripMenuItem.Enabled = True
+        ToolStripMenuItem46.Enabled = True
+        ToolStripMenuItem54.Enabled = True
+    End Sub
+
+    Private Sub EsportaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EsportaToolStripMenuItem.Click
+        Backup.MdiParent = Me
+        Backup.Show()
+    End Sub
+
+    Private Sub ImportaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportaToolStripMenuItem.Click
+        ImportDB.MdiParent = Me
+        ImportDB.Show()
+    End Sub
+
+    Private Sub ToolStripMenuItem52_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem52.Click
+        RiattivaUtente.MdiParent = Me
+        RiattivaUtente.Show()
+    End Sub
+
+    Private Sub ToolStripMenuItem57_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem57.Click
+        Dim controlli As New ImportDB
+        controlli.sblocco()
+    End Sub
+
+    'Il DataBase risulta sbloccato
+    Public Sub controlloRinnovo()
+        TextBoxDEMO.Text = "0"
+    End Sub
+
+    Public Sub EsportaPics()
+        If MsgBox("Esportare anche la cartella immagini prodotti?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+            If Not Directory.Exists(PercorsoDati & "\Item") Then
+                MsgBox("Impossibile trovare la cartella immagini" & vbCrLf & PercorsoDati & "\Item", MsgBoxStyle.Critical)
+            ElseIf FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then
+                My.Computer.FileSystem.CopyDirectory(PercorsoDati & "\Item", FolderBrowserDialog1.SelectedPath & "\Item", True)
+                MsgBox("Esportazione delle immagini completata.", MsgBoxStyle.Information)
+            Else
+                MsgBox("Operazione Annullata!" & Chr(13) & "Le immagini non sono state esportate.", MsgBoxStyle.Information)
+            End If
+        End If
+    End Sub
+
+    Private Sub AssistenzaRemota()
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim cmd As OleDbCommand = New OleDbCommand("SELECT NumeroAssistenza FROM TABNumeroAssistenza WHERE ID=0", objConnection)
+        NumeroAssistenza = cmd.ExecuteScalar
+        If objConnection.State = ConnectionState.Open Then objConnection.Close()
+    End Sub
 
 #Region "Controllo e Creazione Tabelle nuove"
     Private Sub TabNumeroAssistenza()
@@ -227,14 +325,15 @@ Partial Public Class Principale
         End If
     End Sub
     Function ConnectionOn() As Boolean
-        Dim myUri As New Uri("http://www.google.com/")
+        Dim host As String = ConfigurationManager.AppSettings("HostProva")
+        Dim myUri As New Uri("http://" & host & "/")
         Dim myWebRequest As WebRequest = WebRequest.Create(myUri)
         Dim myWebResponse As WebResponse
         If My.Computer.Network.IsAvailable = False Then
             Return False
         Else
             Try
-                If My.Computer.Network.Ping("www.google.com") Then
+                If My.Computer.Network.Ping(host) Then
                     Return True
                 Else
                     myWebResponse = myWebRequest.GetResponse()
@@ -271,13 +370,13 @@ Partial Public Class Principale
             End If
         End If
     End Sub
-    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         'Metodo asincrono scarica MySql.Data.dll
         Call download1()
     End Sub
     Private Sub download1()
         Dim sURL As String
-        sURL = "http://www.vendor.example/public/Software/MySql.Data.dll"
+        sURL = ConfigurationManager.AppSettings("SitoFornitore") & "/public/Software/MySql.Data.dll"
         TCP00.DownloadFile(sURL, Application.StartupPath & "\MySql.Data.dll")
     End Sub
 #End Region
@@ -329,17 +428,17 @@ L0:
     End Sub
 #End Region
 #Region "Download_mysqldump.exe"
-    Private Sub BackgroundWorker7_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BackgroundWorker7_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker7.DoWork
         'Metodo asincrono scarica File mysqldump.exe
         Call download7()
     End Sub
     Private Sub download7()
         Dim sURL As String
-        sURL = "http://www.vendor.example/public/Software/mysqldump.exe"
+        sURL = ConfigurationManager.AppSettings("SitoFornitore") & "/public/Software/mysqldump.exe"
         TCP00.DownloadFile(sURL, Application.StartupPath & "\mysqldump.exe")
     End Sub
 #End Region
-    Private Sub Principale_Shown(sender As Object, e As EventArgs)
+    Private Sub Principale_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         'Controlli Update
         If InternetCheck = 1 Then
             CercaAGGxAGG()
@@ -361,7 +460,7 @@ L0:
     Private Sub CercaAGGxAGG()
 
         ' put the address of the file(page) here (file must be in www.site.xyz/directory/V.txt
-        Dim sURL = "http://www.vendor.example/public/Software/Vagg.txt"
+        Dim sURL = ConfigurationManager.AppSettings("SitoFornitore") & "/public/Software/Vagg.txt"
 
         'Creazione e considerare il file TXT una pagina web e scaricarla
         Dim wClient = New WebClient()
@@ -406,7 +505,7 @@ L0:
 
 
         'Salvo in una varibile l'indirizzo del file TXT da cercare in rete
-        Dim sURL = "http://www.vendor.example/public/Software/EvlaLio/V.txt"
+        Dim sURL = ConfigurationManager.AppSettings("SitoFornitore") & "/public/Software/EvlaLio/V.txt"
 
         'Creazione e considerare il file TXT una pagina web e scaricarla
         Dim wClient = New WebClient()
