@@ -1,0 +1,204 @@
+Imports System.Reflection
+Imports System.Runtime.InteropServices
+Imports System.Threading
+
+''' <summary>
+''' Runs EvlaLio in the test process the way its start does (My.Application with Principale as main
+''' form), on a thread of its own, and acts on its windows as a user would: reads and answers message
+''' boxes, types into forms, presses buttons and menu items, picks files and folders in the dialogs.
+''' </summary>
+Public NotInheritable Class Programma
+    Implements IDisposable
+
+    <DllImport("__Internal")>
+    Private Shared Function mono_runtime_set_main_args(ByVal argc As Integer, ByVal argv As String()) As Integer
+    End Function
+
+    Public Shared ReadOnly Cartella As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
+    Public Shared ReadOnly Database As String = Cartella & "/Database.mdb"
+    Private Const Privato As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+
+    Private ReadOnly Filo As Thread
+
+    Shared Sub New()
+        ' The program finds its files through Application.StartupPath, the folder of argv[0]: that is the
+        ' folder where the build put EvlaLio.exe, as when a user starts it from there.
+        mono_runtime_set_main_args(1, New String() {Cartella & "/EvlaLio.exe"})
+    End Sub
+
+    ''' <summary>Starts the program on the database that is in its folder.</summary>
+    Public Sub New()
+        Filo = New Thread(Sub() EvlaLio.My.MyApplication.Main(New String() {}))
+        Filo.SetApartmentState(ApartmentState.STA)
+        Filo.IsBackground = True
+        Filo.Start()
+    End Sub
+
+    ''' <summary>A new Database.mdb beside the program, made from src/Database.sql as the build does.</summary>
+    Public Shared Sub NuovoDatabase()
+        IO.File.Delete(Database)
+        Esegui("sqlite3", """" & Database & """", IO.File.ReadAllText(Cartella & "/Database.sql"))
+    End Sub
+
+    ''' <summary>Runs SQL on Database.mdb with sqlite3 and gives its output, rows separated by "/".</summary>
+    Public Shared Function Sql(ByVal query As String) As String
+        Return Esegui("sqlite3", "-separator ""|"" """ & Database & """", query).Trim().Replace(vbLf, "/")
+    End Function
+
+    ''' <summary>Runs SQL on the MySQL server named by App.config and gives its output.</summary>
+    Public Shared Function MySql(ByVal query As String) As String
+        Dim s = Configuration.ConfigurationManager.AppSettings
+        Return Esegui("mysql", "-N -B -h " & s("iIndirizzo") & " -u " & s("iUser") & " -p" & s("iPassword") & " " & s("iDatabase"), query).Trim().Replace(vbLf, "/")
+    End Function
+
+    Public Shared Function Esegui(ByVal programma As String, ByVal argomenti As String, Optional ByVal ingresso As String = Nothing) As String
+        Dim info As New ProcessStartInfo(programma, argomenti) With {.UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        Using processo = Process.Start(info)
+            If ingresso IsNot Nothing Then processo.StandardInput.Write(ingresso)
+            processo.StandardInput.Close()
+            Dim uscita = processo.StandardOutput.ReadToEnd()
+            Dim errori = processo.StandardError.ReadToEnd()
+            processo.WaitForExit()
+            If processo.ExitCode <> 0 Then Throw New InvalidOperationException(programma & ": " & errori)
+            Return uscita
+        End Using
+    End Function
+
+    Public ReadOnly Property Terminato As Boolean
+        Get
+            Return Not Filo.IsAlive
+        End Get
+    End Property
+
+    Public Shared Function Attendi(Of T)(ByVal valore As Func(Of T), ByVal cosa As String, Optional ByVal secondi As Integer = 30) As T
+        Dim limite = DateTime.Now.AddSeconds(secondi)
+        Do
+            Dim risultato = valore()
+            If risultato IsNot Nothing AndAlso Not risultato.Equals(False) Then Return risultato
+            If DateTime.Now > limite Then
+                Throw New TimeoutException("Atteso: " & cosa & "; aperte: " & String.Join(", ", Finestre().Select(Function(f) f.GetType().Name & " " & f.Text & If(f.Visible, "", " (nascosta)"))))
+            End If
+            Thread.Sleep(50)
+        Loop
+    End Function
+
+    Public Shared Function Finestre() As Form()
+        Do
+            Try
+                Return Application.OpenForms.Cast(Of Form)().ToArray()
+            Catch ex As InvalidOperationException
+            End Try
+        Loop
+    End Function
+
+    ''' <summary>Waits for the visible form of this type and gives it.</summary>
+    Public Function Finestra(Of T As Form)() As T
+        Return Attendi(Function() Finestre().OfType(Of T)().FirstOrDefault(Function(f) f.Visible), GetType(T).Name)
+    End Function
+
+    Public ReadOnly Property Principale As EvlaLio.Principale
+        Get
+            Return Finestra(Of EvlaLio.Principale)()
+        End Get
+    End Property
+
+    ''' <summary>Waits until the program is past its start: Shown has run, and it starts Timer2 last.</summary>
+    Public Sub AttendiAvvio()
+        Dim p = Principale
+        Attendi(Function() p.Timer2.Enabled, "la fine dell'avvio")
+    End Sub
+
+    Private Function Avviso() As Form
+        Return Attendi(Function() Finestre().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible), "un messaggio")
+    End Function
+
+    ''' <summary>Waits for a message box and gives its text, leaving it open.</summary>
+    Public Function Messaggio() As String
+        Dim box = Avviso()
+        Return CStr(box.GetType().GetField("msgbox_text", Privato).GetValue(box))
+    End Function
+
+    ''' <summary>Answers the message box that is open with the button of this text ("OK", "Yes", "No"), and gives the message.</summary>
+    Public Function Rispondi(ByVal bottone As String) As String
+        Dim box = Avviso()
+        Dim testo = CStr(box.GetType().GetField("msgbox_text", Privato).GetValue(box))
+        Premi(box.Controls.OfType(Of Button)().Single(Function(b) b.Text = bottone))
+        Attendi(Function() box.IsDisposed OrElse Not box.Visible, "la chiusura del messaggio")
+        Return testo
+    End Function
+
+    ''' <summary>Answers InputBox: types the text and presses OK.</summary>
+    Public Sub RispondiInput(ByVal testo As String)
+        Dim box = Attendi(Function() Finestre().FirstOrDefault(Function(f) f.Visible AndAlso f.Controls.OfType(Of TextBox)().Any() AndAlso f.Controls.OfType(Of Button)().Any(Function(b) b.Text = "Cancel") AndAlso f.GetType() Is GetType(Form)), "la richiesta di un testo")
+        Scrivi(box.Controls.OfType(Of TextBox)().Single(), testo)
+        Premi(box.Controls.OfType(Of Button)().Single(Function(b) b.Text = "OK"))
+        Attendi(Function() box.IsDisposed OrElse Not box.Visible, "la chiusura della richiesta")
+    End Sub
+
+    Public Shared Sub Scrivi(ByVal campo As Control, ByVal testo As String)
+        campo.Invoke(Sub() campo.Text = testo)
+    End Sub
+
+    ''' <summary>Presses a button without waiting for what it does, as a click does.</summary>
+    Public Shared Sub Premi(ByVal bottone As Button)
+        Attendi(Function() bottone.Enabled, "il bottone " & bottone.Text & " attivo")
+        bottone.BeginInvoke(New MethodInvoker(AddressOf bottone.PerformClick))
+    End Sub
+
+    ''' <summary>Chooses a menu item that the user can reach: enabled, and shown, with its menu enabled.</summary>
+    Public Sub Menu(ByVal voce As ToolStripMenuItem)
+        Dim p = Principale
+        Dim catena = voce
+        Do While catena IsNot Nothing
+            If Not catena.Enabled OrElse Not catena.Available Then Throw New InvalidOperationException("La voce " & catena.Text & " non si può scegliere")
+            catena = TryCast(catena.OwnerItem, ToolStripMenuItem)
+        Loop
+        p.BeginInvoke(New MethodInvoker(AddressOf voce.PerformClick))
+    End Sub
+
+    Private Shared Function Campo(Of T)(ByVal oggetto As Object, ByVal nome As String, Optional ByVal tipo As Type = Nothing) As T
+        Return CType((If(tipo, oggetto.GetType())).GetField(nome, Privato).GetValue(oggetto), T)
+    End Function
+
+    ''' <summary>Picks a file in the open-file dialog that is shown: types its path and presses Open.</summary>
+    Public Sub ScegliFile(ByVal dialogo As FileDialog, ByVal percorso As String)
+        Dim finestra = Campo(Of Form)(dialogo, "form", GetType(FileDialog))
+        Attendi(Function() finestra.Visible, "la scelta di un file")
+        Scrivi(Campo(Of ComboBox)(dialogo, "fileNameComboBox", GetType(FileDialog)), percorso)
+        Premi(Campo(Of Button)(dialogo, "openSaveButton", GetType(FileDialog)))
+        Attendi(Function() Not finestra.Visible, "la chiusura della scelta del file")
+    End Sub
+
+    Public Sub AnnullaFile(ByVal dialogo As FileDialog)
+        Dim finestra = Campo(Of Form)(dialogo, "form", GetType(FileDialog))
+        Attendi(Function() finestra.Visible, "la scelta di un file")
+        Premi(Campo(Of Button)(dialogo, "cancelButton", GetType(FileDialog)))
+        Attendi(Function() Not finestra.Visible, "la chiusura della scelta del file")
+    End Sub
+
+    ''' <summary>Picks a folder in the folder dialog that is shown (Nothing presses Cancel).</summary>
+    Public Sub ScegliCartella(ByVal dialogo As FolderBrowserDialog, ByVal percorso As String)
+        Dim albero = Campo(Of TreeView)(dialogo, "folderBrowserTreeView")
+        Dim finestra = Attendi(Function() If(albero.FindForm()?.Visible, False), "la scelta di una cartella")
+        Dim form = albero.FindForm()
+        If percorso Is Nothing Then
+            Premi(Campo(Of Button)(dialogo, "cancelButton"))
+        Else
+            form.Invoke(Sub() albero.GetType().GetProperty("SelectedPath").SetValue(albero, percorso))
+            Premi(Campo(Of Button)(dialogo, "okButton"))
+        End If
+        Attendi(Function() Not form.Visible, "la chiusura della scelta della cartella")
+    End Sub
+
+    ''' <summary>Closes whatever the program has open and waits for it to end.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Dim aperte = Finestre()
+        If aperte.Length > 0 AndAlso Filo.IsAlive Then
+            Try
+                aperte(0).BeginInvoke(New MethodInvoker(AddressOf Application.Exit))
+            Catch ex As Exception
+            End Try
+        End If
+        Filo.Join(20000)
+    End Sub
+End Class
