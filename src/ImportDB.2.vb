@@ -165,7 +165,7 @@ ErrorHandler:
             "Si vuole inserire un nuovo Codice di Sblocco", vbYesNo) = vbYes Then
                 sblocco()
 
-                If objConnection.State = ConnectionState.Open Then objConnection.Close()
+                If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Else
                 If objConnection.State = ConnectionState.Open Then objConnection.Close()
                 Close()

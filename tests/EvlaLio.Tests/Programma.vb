@@ -40,6 +40,28 @@ Public NotInheritable Class Programma
         Esegui("sqlite3", """" & Database & """", IO.File.ReadAllText(Cartella & "/Database.sql"))
     End Sub
 
+    ''' <summary>
+    ''' A new database on which the program has started once on this PC with only the administrator
+    ''' (its trial begins today, its start is logged), then given the other users. Each user is
+    ''' "Nome,CF,Password,Ruolo,Attivo".
+    ''' </summary>
+    Public Shared Sub Installa(ByVal amministratore As String, ParamArray ByVal altri As String())
+        NuovoDatabase()
+        AggiungiUtente(amministratore)
+        Using programma As New Programma
+            programma.AttendiAvvio()
+        End Using
+        For Each utente In altri
+            AggiungiUtente(utente)
+        Next
+    End Sub
+
+    Public Shared Sub AggiungiUtente(ByVal utente As String)
+        Sql(String.Format("INSERT INTO Utente (Nome,CF,Password,Ruolo,Attivo) VALUES ('{0}','{1}','{2}','{3}','{4}')", utente.Split(","c)))
+    End Sub
+
+    Public Const Amministratore As String = "Mario Rossi,RSSMRA80A01H501U,segreta,Amministratore,SI"
+
     ''' <summary>Runs SQL on Database.mdb with sqlite3 and gives its output, rows separated by "/".</summary>
     Public Shared Function Sql(ByVal query As String) As String
         Return Esegui("sqlite3", "-separator ""|"" """ & Database & """", query).Trim().Replace(vbLf, "/")
@@ -85,7 +107,7 @@ Public NotInheritable Class Programma
     Public Shared Function Finestre() As Form()
         Do
             Try
-                Return Application.OpenForms.Cast(Of Form)().ToArray()
+                Return Application.OpenForms.Cast(Of Form)().Where(Function(f) Not f.IsDisposed).ToArray()
             Catch ex As InvalidOperationException
             End Try
         Loop
