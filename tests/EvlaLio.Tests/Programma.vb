@@ -62,6 +62,38 @@ Public NotInheritable Class Programma
 
     Public Const Amministratore As String = "Mario Rossi,RSSMRA80A01H501U,segreta,Amministratore,SI"
 
+    ''' <summary>
+    ''' Gives an App.config setting another value, as a user editing EvlaLio.exe.config would, until
+    ''' the returned object is disposed.
+    ''' </summary>
+    Public Shared Function Impostazione(ByVal chiave As String, ByVal valore As String) As IDisposable
+        Dim file = AppDomain.CurrentDomain.SetupInformation.ConfigurationFile
+        Dim prima = IO.File.ReadAllText(file)
+        IO.File.WriteAllText(file, Text.RegularExpressions.Regex.Replace(prima, "(<add key=""" & chiave & """ value="")[^""]*", "${1}" & valore))
+        RileggiConfig()
+        Return New Ripristino(Sub()
+                                  IO.File.WriteAllText(file, prima)
+                                  RileggiConfig()
+                              End Sub)
+    End Function
+
+    ' Mono's RefreshSection does nothing: its configuration system forgets the file it has read instead.
+    Private Shared Sub RileggiConfig()
+        Dim sistema = GetType(Configuration.ConfigurationManager).GetField("configSystem", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        sistema.GetType().GetField("cfg", Privato).SetValue(sistema, Nothing)
+    End Sub
+
+    Private NotInheritable Class Ripristino
+        Implements IDisposable
+        Private ReadOnly Azione As Action
+        Public Sub New(ByVal azione As Action)
+            Me.Azione = azione
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Azione()
+        End Sub
+    End Class
+
     ''' <summary>Runs SQL on Database.mdb with sqlite3 and gives its output, rows separated by "/".</summary>
     Public Shared Function Sql(ByVal query As String) As String
         Return Esegui("sqlite3", "-separator ""|"" """ & Database & """", query).Trim().Replace(vbLf, "/")
@@ -200,16 +232,16 @@ Public NotInheritable Class Programma
 
     ''' <summary>Picks a folder in the folder dialog that is shown (Nothing presses Cancel).</summary>
     Public Sub ScegliCartella(ByVal dialogo As FolderBrowserDialog, ByVal percorso As String)
-        Dim albero = Campo(Of TreeView)(dialogo, "folderBrowserTreeView")
-        Dim finestra = Attendi(Function() If(albero.FindForm()?.Visible, False), "la scelta di una cartella")
-        Dim form = albero.FindForm()
+        Dim finestra = Campo(Of Form)(dialogo, "form", GetType(CommonDialog))
+        Attendi(Function() finestra.Visible, "la scelta di una cartella")
         If percorso Is Nothing Then
             Premi(Campo(Of Button)(dialogo, "cancelButton"))
         Else
-            form.Invoke(Sub() albero.GetType().GetProperty("SelectedPath").SetValue(albero, percorso))
-            Premi(Campo(Of Button)(dialogo, "okButton"))
+            ' What selecting the folder in the tree does: the dialog takes its path, then OK.
+            finestra.Invoke(Sub() GetType(FolderBrowserDialog).GetField("selectedPath", Privato).SetValue(dialogo, percorso))
+            finestra.BeginInvoke(New MethodInvoker(Sub() GetType(FolderBrowserDialog).GetMethod("OnClickOKButton", Privato).Invoke(dialogo, {Nothing, EventArgs.Empty})))
         End If
-        Attendi(Function() Not form.Visible, "la chiusura della scelta della cartella")
+        Attendi(Function() Not finestra.Visible, "la chiusura della scelta della cartella")
     End Sub
 
     ''' <summary>Closes whatever the program has open and waits for it to end.</summary>
