@@ -253,9 +253,9 @@ Partial Public Class ImportDB
         If OpenFileDialog1.CheckFileExists And (OpenFileDialog1.FileName.Contains("Database") Or OpenFileDialog1.FileName.Contains("database")) Then
             If MsgBox("ATTENZIONE !!!" & Chr(13) & "Importando questi dati si sovrascriveranno i dati attualmente in uso." & Chr(13) & "PROCEDERE?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
 
-                ' This is a plain string comparison, so a different spelling or case of the same
-                ' path is not treated as the live database.
-                If OpenFileDialog1.FileName <> Principale.TextBox5.Text Then
+                ' This is a plain string comparison once the separators are made alike, so a
+                ' different spelling or case of the same path is not treated as the live database.
+                If OpenFileDialog1.FileName.Replace("\", IO.Path.DirectorySeparatorChar) <> Principale.TextBox5.Text.Replace("\", IO.Path.DirectorySeparatorChar) Then
 
                     If File.Exists(Principale.TextBox5.Text) Then
                         Dim origine As String = Principale.TextBox5.Text
