@@ -405,7 +405,7 @@ Partial Public Class Principale
                 Me.BackgroundImage = ArcImg.PictureBox8.Image
             Else
                 If File.Exists(Application.StartupPath & "\Sfondo." & Estensione) Then
-                    ArcImg.PictureBox9.Load(Application.StartupPath & "\Sfondo." & Estensione)
+                    ArcImg.PictureBox9.Load(Path.Combine(Application.StartupPath, "Sfondo." & Estensione))
                     Me.BackgroundImage = ArcImg.PictureBox9.Image
                 Else
                     Me.BackgroundImage = ArcImg.PictureBox8.Image
