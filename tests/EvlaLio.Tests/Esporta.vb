@@ -3,12 +3,6 @@ Imports Xunit
 
 Public Class Esporta
 
-    Private Shared Function NuovaCartella() As String
-        Dim cartella = Path.Combine(Path.GetTempPath(), "evlalio-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(cartella)
-        Return cartella
-    End Function
-
     ''' <summary>The pictures folder Item beside the database, with two pictures (Nothing: no folder).</summary>
     Public Shared Sub Immagini(ByVal presenti As Boolean)
         Dim item = Programma.Cartella & "/Item"
@@ -32,7 +26,7 @@ Public Class Esporta
     Public Sub CopiaIlDatabaseEPoiLeImmaginiNellaCartellaScelta()
         Programma.Installa(Programma.Amministratore, "Sara Neri,NRESRA70D50H501Z,sara,Operatore,NO")
         Immagini(True)
-        Dim destinazione = NuovaCartella()
+        Dim destinazione = Programma.NuovaCartella()
         Using programma As New Programma
             Dim backup = AvviaEsporta(programma)
             programma.ScegliCartella(backup.FolderBrowserDialog1, destinazione)
@@ -64,7 +58,7 @@ Public Class Esporta
     Public Sub SenzaCartellaItemLoDiceENonCopiaImmagini()
         Programma.Installa(Programma.Amministratore)
         Immagini(False)
-        Dim destinazione = NuovaCartella()
+        Dim destinazione = Programma.NuovaCartella()
         Using programma As New Programma
             Dim backup = AvviaEsporta(programma)
             programma.ScegliCartella(backup.FolderBrowserDialog1, destinazione)
@@ -83,7 +77,7 @@ Public Class Esporta
                         "CREATE TABLE Table19 (ID int primary key, CODICE VARCHAR(255), CampoA1 VARCHAR(255));" &
                         "INSERT INTO Utente VALUES (1,'Mario Rossi','RSSMRA80A01H501U','segreta','Amministratore','SI');" &
                         "INSERT INTO Table19 VALUES (7,'Sfondo','SfondoBase')")
-        Dim destinazione = NuovaCartella()
+        Dim destinazione = Programma.NuovaCartella()
         Using Programma.Impostazione("iSystem", "1")
             Using programma As New Programma
                 Dim backup = AvviaEsporta(programma)

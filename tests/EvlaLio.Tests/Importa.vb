@@ -6,8 +6,7 @@ Public Class Importa
     ''' <summary>A Database.mdb made on this PC with these users, kept in a folder of its own.</summary>
     Private Shared Function AltroDatabase(ByVal amministratore As String, ParamArray ByVal altri As String()) As String
         Programma.Installa(amministratore, altri)
-        Dim cartella = Path.Combine(Path.GetTempPath(), "evlalio-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(cartella)
+        Dim cartella = Programma.NuovaCartella()
         File.Copy(Programma.Database, cartella & "/Database.mdb")
         Return cartella & "/Database.mdb"
     End Function
@@ -90,7 +89,7 @@ Public Class Importa
     Public Sub LeImmaginiImportateSostituisconoLaCartellaItem()
         Programma.Installa(Programma.Amministratore)
         Esporta.Immagini(True)
-        Dim nuove = Path.Combine(Path.GetTempPath(), "evlalio-" & Guid.NewGuid().ToString("N"), "Item")
+        Dim nuove = Programma.NuovaCartella() & "/Item"
         Directory.CreateDirectory(nuove)
         File.WriteAllText(nuove & "/montatura1.jpg", "tre")
         File.WriteAllText(nuove & "/montatura2.jpg", "quattro")

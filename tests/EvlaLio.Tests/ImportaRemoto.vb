@@ -5,13 +5,15 @@ Imports Xunit
 Public Class ImportaRemoto
 
     Private Shared Function NuovoFile(ByVal nome As String, ByVal testo As String) As String
-        Dim cartella = Path.Combine(Path.GetTempPath(), "evlalio-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(cartella)
+        Dim cartella = Programma.NuovaCartella()
         File.WriteAllText(cartella & "/" & nome, testo)
         Return cartella & "/" & nome
     End Function
 
-    ''' <summary>Opzioni > Database > Importa in remote mode with this .sql file, leaving the .mdb as it is.</summary>
+    ''' <summary>
+    ''' Opzioni > Database > Importa in remote mode with this .sql file (Nothing: the choice is
+    ''' cancelled), leaving the .mdb as it is.
+    ''' </summary>
     Private Shared Sub Importa(ByVal dump As String)
         Using programma As New Programma
             programma.AttendiAvvio()
@@ -19,9 +21,14 @@ Public Class ImportaRemoto
             Dim importa = programma.Finestra(Of EvlaLio.ImportDB)()
             Programma.Premi(importa.Button1)
             Assert.Equal("1) Importare il file .sql", programma.Rispondi("OK"))
-            programma.ScegliFile(importa.OpenFileDialog2, dump)
-            Assert.Equal("Importazione Terminata.", programma.Rispondi("OK"))
-            Assert.Equal("Importazione Remota Terminata.", programma.Rispondi("OK"))
+            If dump Is Nothing Then
+                programma.AnnullaFile(importa.OpenFileDialog2)
+                Assert.Equal("Il file selezionato è stato rimosso.", programma.Rispondi("OK"))
+            Else
+                programma.ScegliFile(importa.OpenFileDialog2, dump)
+                Assert.Equal("Importazione Terminata.", programma.Rispondi("OK"))
+                Assert.Equal("Importazione Remota Terminata.", programma.Rispondi("OK"))
+            End If
             Assert.Equal("2) Importare il file .mdb", programma.Rispondi("OK"))
             programma.AnnullaFile(importa.OpenFileDialog1)
             programma.Rispondi("OK")
@@ -30,8 +37,7 @@ Public Class ImportaRemoto
     End Sub
 
     Private Shared Function Esporta() As String
-        Dim cartella = Path.Combine(Path.GetTempPath(), "evlalio-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(cartella)
+        Dim cartella = Programma.NuovaCartella()
         Using programma As New Programma
             programma.AttendiAvvio()
             programma.Menu(programma.Principale.EsportaToolStripMenuItem)
@@ -78,19 +84,7 @@ Public Class ImportaRemoto
         Programma.Installa(Programma.Amministratore)
         Programma.MySql("DROP TABLE IF EXISTS Utente;CREATE TABLE Utente (ID int primary key, Nome VARCHAR(255));INSERT INTO Utente VALUES (5,'Resta')")
         Using Programma.Impostazione("iSystem", "1")
-            Using programma As New Programma
-                programma.AttendiAvvio()
-                programma.Menu(programma.Principale.ImportaToolStripMenuItem)
-                Dim importa = programma.Finestra(Of EvlaLio.ImportDB)()
-                Programma.Premi(importa.Button1)
-                programma.Rispondi("OK")
-                programma.AnnullaFile(importa.OpenFileDialog2)
-                Assert.Equal("Il file selezionato è stato rimosso.", programma.Rispondi("OK"))
-                Assert.Equal("2) Importare il file .mdb", programma.Rispondi("OK"))
-                programma.AnnullaFile(importa.OpenFileDialog1)
-                programma.Rispondi("OK")
-                programma.Rispondi("No")
-            End Using
+            Importa(Nothing)
         End Using
         Assert.Equal("5	Resta", Programma.MySql("SELECT * FROM Utente"))
     End Sub

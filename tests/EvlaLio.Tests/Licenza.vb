@@ -56,21 +56,7 @@ Public Class Licenza
     End Sub
 
     <Fact>
-    Public Sub InserisciCodiceSbloccoRifiutaUnCodiceErrato()
-        Programma.Installa(Programma.Amministratore)
-        Using programma As New Programma
-            programma.AttendiAvvio()
-            programma.Menu(programma.Principale.ToolStripMenuItem57)
-            programma.RispondiInput("12345")
-            Assert.Equal("Codice Errato!", programma.Rispondi("OK"))
-            programma.Rispondi("OK")
-            Programma.Attendi(Function() programma.Principale.ToolStripMenuItem57.Enabled, "Inserisci Codice Sblocco ancora attivo")
-        End Using
-        Assert.Equal("12345|-1", Programma.Sql("SELECT Sblocco,Licenza FROM DatiSoftware"))
-    End Sub
-
-    <Fact>
-    Public Sub UnaRispostaVuotaNonRegistraNulla()
+    Public Sub InserisciCodiceSbloccoRifiutaUnaRispostaVuotaEUnCodiceErrato()
         Programma.Installa(Programma.Amministratore)
         Using programma As New Programma
             programma.AttendiAvvio()
@@ -78,7 +64,14 @@ Public Class Licenza
             programma.RispondiInput("")
             Assert.Equal("Codice Errato!", programma.Rispondi("OK"))
             programma.Rispondi("OK")
+            Assert.Equal("0000000000", Programma.Sql("SELECT Sblocco FROM DatiSoftware"))
+
+            programma.Menu(programma.Principale.ToolStripMenuItem57)
+            programma.RispondiInput("12345")
+            Assert.Equal("Codice Errato!", programma.Rispondi("OK"))
+            Assert.StartsWith("Per ottenere il codice di accesso,", programma.Rispondi("OK"))
+            Programma.Attendi(Function() programma.Principale.ToolStripMenuItem57.Enabled, "Inserisci Codice Sblocco ancora attivo")
         End Using
-        Assert.Equal("0000000000", Programma.Sql("SELECT Sblocco FROM DatiSoftware"))
+        Assert.Equal("12345|-1", Programma.Sql("SELECT Sblocco,Licenza FROM DatiSoftware"))
     End Sub
 End Class

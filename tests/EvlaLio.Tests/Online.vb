@@ -75,6 +75,12 @@ Public Class Online
         Assert.Equal("1000001", Programma.Sql("SELECT NumeroV FROM TABNumeroV"))
     End Sub
 
+    ''' <summary>Waits until the program has downloaded this file of the site beside itself.</summary>
+    Private Shared Sub Scaricato(ByVal sito As Sito, ByVal nome As String)
+        Dim pubblicato = File.ReadAllBytes(sito.Software & "/" & nome)
+        Programma.Attendi(Function() File.Exists(Programma.Cartella & "/" & nome) AndAlso File.ReadAllBytes(Programma.Cartella & "/" & nome).SequenceEqual(pubblicato), nome & " scaricato")
+    End Sub
+
     <Fact>
     Public Sub MySqlDataMancanteVieneScaricatoDalSito()
         Programma.Installa(Programma.Amministratore)
@@ -83,9 +89,8 @@ Public Class Online
             File.Delete(libreria)
             Using programma As New Programma
                 programma.AttendiAvvio()
-                Programma.Attendi(Function() File.Exists(libreria) AndAlso New FileInfo(libreria).Length = New FileInfo(sito.Software & "/MySql.Data.dll").Length, "MySql.Data.dll scaricato")
+                Scaricato(sito, "MySql.Data.dll")
             End Using
-            Assert.Equal(File.ReadAllBytes(sito.Software & "/MySql.Data.dll"), File.ReadAllBytes(libreria))
         End Using
     End Sub
 
@@ -98,10 +103,9 @@ Public Class Online
             Using Programma.Impostazione("iSystem", "1")
                 Using programma As New Programma
                     programma.AttendiAvvio()
-                    Programma.Attendi(Function() File.Exists(dump) AndAlso New FileInfo(dump).Length = New FileInfo(sito.Software & "/mysqldump.exe").Length, "mysqldump.exe scaricato")
+                    Scaricato(sito, "mysqldump.exe")
                 End Using
             End Using
-            Assert.Equal(File.ReadAllBytes(sito.Software & "/mysqldump.exe"), File.ReadAllBytes(dump))
         End Using
         Programma.Esegui("chmod", "+x """ & dump & """")
     End Sub

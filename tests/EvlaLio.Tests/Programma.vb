@@ -60,6 +60,13 @@ Public NotInheritable Class Programma
         Sql(String.Format("INSERT INTO Utente (Nome,CF,Password,Ruolo,Attivo) VALUES ('{0}','{1}','{2}','{3}','{4}')", utente.Split(","c)))
     End Sub
 
+    ''' <summary>A new empty folder under the temporary folder.</summary>
+    Public Shared Function NuovaCartella() As String
+        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "evlalio-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(cartella)
+        Return cartella
+    End Function
+
     Public Const Amministratore As String = "Mario Rossi,RSSMRA80A01H501U,segreta,Amministratore,SI"
 
     ''' <summary>

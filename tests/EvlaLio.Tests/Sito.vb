@@ -13,7 +13,7 @@ Public NotInheritable Class Sito
     Public ReadOnly Software As String
 
     Public Sub New(Optional ByVal versione As String = Nothing, Optional ByVal versioneAgg As String = Nothing)
-        Dim radice = Path.Combine(Path.GetTempPath(), "evlalio-" & Guid.NewGuid().ToString("N"))
+        Dim radice = Programma.NuovaCartella() & "/sito"
         My.Computer.FileSystem.CopyDirectory(Programma.Cartella & "/vendor", radice)
         Software = radice & "/public/Software"
         File.Copy(Programma.Cartella & "/MySql.Data.dll", Software & "/MySql.Data.dll", True)
