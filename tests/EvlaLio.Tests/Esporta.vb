@@ -14,7 +14,8 @@ Public Class Esporta
         End If
     End Sub
 
-    Private Shared Function AvviaEsporta(ByVal programma As Programma) As EvlaLio.Backup
+    ''' <summary>After the start, Opzioni > Database > Esporta, then ESPORTA.</summary>
+    Friend Shared Function AvviaEsporta(ByVal programma As Programma) As EvlaLio.Backup
         programma.AttendiAvvio()
         programma.Menu(programma.Principale.EsportaToolStripMenuItem)
         Dim backup = programma.Finestra(Of EvlaLio.Backup)()

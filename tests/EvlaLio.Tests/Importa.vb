@@ -11,7 +11,8 @@ Public Class Importa
         Return cartella & "/Database.mdb"
     End Function
 
-    Private Shared Function AvviaImporta(ByVal programma As Programma) As EvlaLio.ImportDB
+    ''' <summary>After the start, Opzioni > Database > Importa, then IMPORTA.</summary>
+    Friend Shared Function AvviaImporta(ByVal programma As Programma) As EvlaLio.ImportDB
         programma.AttendiAvvio()
         programma.Menu(programma.Principale.ImportaToolStripMenuItem)
         Dim importa = programma.Finestra(Of EvlaLio.ImportDB)()

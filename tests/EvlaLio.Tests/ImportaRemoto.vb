@@ -16,10 +16,7 @@ Public Class ImportaRemoto
     ''' </summary>
     Private Shared Sub Importa(ByVal dump As String)
         Using programma As New Programma
-            programma.AttendiAvvio()
-            programma.Menu(programma.Principale.ImportaToolStripMenuItem)
-            Dim importa = programma.Finestra(Of EvlaLio.ImportDB)()
-            Programma.Premi(importa.Button1)
+            Dim importa = EvlaLio.Tests.Importa.AvviaImporta(programma)
             Assert.Equal("1) Importare il file .sql", programma.Rispondi("OK"))
             If dump Is Nothing Then
                 programma.AnnullaFile(importa.OpenFileDialog2)
@@ -39,10 +36,7 @@ Public Class ImportaRemoto
     Private Shared Function Esporta() As String
         Dim cartella = Programma.NuovaCartella()
         Using programma As New Programma
-            programma.AttendiAvvio()
-            programma.Menu(programma.Principale.EsportaToolStripMenuItem)
-            Dim backup = programma.Finestra(Of EvlaLio.Backup)()
-            Programma.Premi(backup.Button1)
+            Dim backup = EvlaLio.Tests.Esporta.AvviaEsporta(programma)
             programma.ScegliCartella(backup.FolderBrowserDialog1, cartella)
             programma.Rispondi("Yes")
             Programma.Attendi(Function() Directory.GetFiles(cartella, "Database*.mdb").Any(), "la copia del database")
