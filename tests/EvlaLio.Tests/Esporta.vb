@@ -1,9 +1,6 @@
-Imports System.IO
-Imports Xunit
-
 Public Class Esporta
 
-    ''' <summary>The pictures folder Item beside the database, with two pictures (Nothing: no folder).</summary>
+    ''' <summary>The pictures folder Item beside the database: with two pictures, or none at all.</summary>
     Public Shared Sub Immagini(ByVal presenti As Boolean)
         Dim item = Programma.Cartella & "/Item"
         If Directory.Exists(item) Then Directory.Delete(item, True)

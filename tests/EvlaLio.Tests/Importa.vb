@@ -1,6 +1,3 @@
-Imports System.IO
-Imports Xunit
-
 Public Class Importa
 
     ''' <summary>A Database.mdb made on this PC with these users, kept in a folder of its own.</summary>

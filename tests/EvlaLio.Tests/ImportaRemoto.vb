@@ -1,6 +1,3 @@
-Imports System.IO
-Imports Xunit
-
 ' Remote mode (iSystem 1) against the MariaDB that App.config names.
 Public Class ImportaRemoto
 

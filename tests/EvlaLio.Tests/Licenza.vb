@@ -1,5 +1,3 @@
-Imports Xunit
-
 ' The trial of 60 days and the unlock code. No test knows a right code: only wrong ones are tried.
 Public Class Licenza
 

@@ -1,6 +1,3 @@
-Imports System.IO
-Imports Xunit
-
 ' The internet indicator and what the start does online, against the vendor's site stand-in.
 ' This build's version is 6.0.1, that is 1000001 in the 7-digit form.
 Public Class Online

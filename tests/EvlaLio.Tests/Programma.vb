@@ -56,7 +56,7 @@ Public NotInheritable Class Programma
         Next
     End Sub
 
-    Public Shared Sub AggiungiUtente(ByVal utente As String)
+    Private Shared Sub AggiungiUtente(ByVal utente As String)
         Sql(String.Format("INSERT INTO Utente (Nome,CF,Password,Ruolo,Attivo) VALUES ('{0}','{1}','{2}','{3}','{4}')", utente.Split(","c)))
     End Sub
 
@@ -171,12 +171,6 @@ Public NotInheritable Class Programma
 
     Private Function Avviso() As Form
         Return Attendi(Function() Finestre().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible), "un messaggio")
-    End Function
-
-    ''' <summary>Waits for a message box and gives its text, leaving it open.</summary>
-    Public Function Messaggio() As String
-        Dim box = Avviso()
-        Return CStr(box.GetType().GetField("msgbox_text", Privato).GetValue(box))
     End Function
 
     ''' <summary>Answers the message box that is open with the button of this text ("OK", "Yes", "No"), and gives the message.</summary>
