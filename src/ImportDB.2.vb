@@ -169,6 +169,7 @@ ErrorHandler:
             Else
                 If objConnection.State = ConnectionState.Open Then objConnection.Close()
                 Close()
+                Exit Sub
             End If
         End If
 

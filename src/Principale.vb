@@ -29,26 +29,12 @@ Partial Public Class Principale
     Private Declare Function InternetGetConnectedState Lib "wininet.dll" (ByRef lpdwFlags As Integer, ByVal dwReserved As Integer) As Boolean
 
     Private Sub Principale_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim impostazioni = ConfigurationManager.AppSettings
-        TextBox5.Text = Application.StartupPath & "\Database.mdb"
+        'TextBox5 e le impostazioni vengono dai controlli di avvio (My.Application Startup)
         objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
         TCP00 = New WebClient()
-        TextBoxiSystem.Text = impostazioni("iSystem")
-        TextBoxiIndirizzo.Text = impostazioni("iIndirizzo")
-        TextBoxiDatabase.Text = impostazioni("iDatabase")
-        TextBoxiUser.Text = impostazioni("iUser")
-        TextBoxiPassword.Text = impostazioni("iPassword")
         'Versione nella forma di 7 cifre che CercaAGG mostra: 6.1.05 diventa 1000105
         Dim versione As Version = GetType(Principale).Assembly.GetName().Version
         NumeroV = 1000000 + (versione.Major - 6) * 1000 + versione.Minor * 100 + versione.Build
-
-        'Controlli di avvio: se rifiutano chiudono ImportDB, e il programma termina
-        Dim controlli As New ImportDB
-        controlli.controlloIMPORT()
-        If controlli.IsDisposed Then
-            Me.Close()
-            Exit Sub
-        End If
 
         TabNumeroAssistenza()
         TabAGG()

@@ -48,6 +48,7 @@ Public Class Avvio
             Do Until programma.Terminato
                 Assert.StartsWith("Unexpected error", programma.Rispondi("OK"))
             Loop
+            programma.AttendiFine()
         End Using
         Assert.False(IO.File.Exists(Programma.Database))
     End Sub

@@ -24,7 +24,7 @@ Public Class Licenza
             Assert.StartsWith("Richiesto codice di attivazione valido.", programma.Rispondi("Yes"))
             programma.RispondiInput("ABC123")
             Assert.Equal("Codice Errato", programma.Rispondi("OK"))
-            Programma.Attendi(Function() programma.Terminato, "la fine del programma")
+            programma.AttendiFine()
         End Using
         Assert.Equal("ABC123|-1", Programma.Sql("SELECT Sblocco,Licenza FROM DatiSoftware"))
     End Sub
@@ -35,12 +35,12 @@ Public Class Licenza
         Using programma As New Programma
             programma.Rispondi("No")
             Assert.StartsWith("Per ottenere il codice di accesso,", programma.Rispondi("OK"))
-            Programma.Attendi(Function() programma.Terminato, "la fine del programma")
+            programma.AttendiFine()
         End Using
     End Sub
 
     <Fact>
-    Public Sub UnDatabaseDiUnAltroPcChiedeUnNuovoCodice()
+    Public Sub UnDatabaseDiUnAltroPcChiedeUnNuovoCodiceOTermina()
         Programma.Installa(Programma.Amministratore)
         Programma.Sql("UPDATE DatiSoftware SET CodiceHD='12345'")
         Using programma As New Programma
@@ -50,6 +50,10 @@ Public Class Licenza
             Assert.StartsWith("Per ottenere il codice di accesso,", programma.Rispondi("OK"))
             programma.AttendiAvvio()
             Assert.True(programma.Principale.ToolStripMenuItem57.Enabled)
+        End Using
+        Using programma As New Programma
+            programma.Rispondi("No")
+            programma.AttendiFine()
         End Using
     End Sub
 

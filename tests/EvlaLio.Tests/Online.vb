@@ -29,7 +29,7 @@ Public Class Online
         Using New Sito(versione:="1000105")
             Using programma As New Programma
                 Assert.Equal("State utilizzando la versione 6.0.01 " & vbCrLf & "E' disponibile l'aggiornamento alla versione 6.1.05 " & vbCrLf & "Si desidera aggiornare il software ora?", programma.Rispondi("Yes"))
-                Programma.Attendi(Function() programma.Terminato, "la fine del programma")
+                programma.AttendiFine()
             End Using
         End Using
         Assert.Equal(File.ReadAllBytes(Programma.Database), File.ReadAllBytes(copia))

@@ -19,6 +19,7 @@ Public NotInheritable Class Programma
     Private Const Privato As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
     Private ReadOnly Filo As Thread
+    Private Errore As Exception
 
     Shared Sub New()
         ' The program finds its files through Application.StartupPath, the folder of argv[0]: that is the
@@ -28,7 +29,13 @@ Public NotInheritable Class Programma
 
     ''' <summary>Starts the program on the database that is in its folder.</summary>
     Public Sub New()
-        Filo = New Thread(Sub() EvlaLio.My.MyApplication.Main(New String() {}))
+        Filo = New Thread(Sub()
+                              Try
+                                  EvlaLio.My.MyApplication.Main(New String() {})
+                              Catch ex As Exception
+                                  Errore = ex
+                              End Try
+                          End Sub)
         Filo.SetApartmentState(ApartmentState.STA)
         Filo.IsBackground = True
         Filo.Start()
@@ -130,6 +137,12 @@ Public NotInheritable Class Programma
             Return Not Filo.IsAlive
         End Get
     End Property
+
+    ''' <summary>Waits for the program's end, and checks that it ended cleanly: Main returned without an exception.</summary>
+    Public Sub AttendiFine()
+        Attendi(Function() Terminato, "la fine del programma")
+        Assert.Null(Errore)
+    End Sub
 
     Public Shared Function Attendi(Of T)(ByVal valore As Func(Of T), ByVal cosa As String, Optional ByVal secondi As Integer = 30) As T
         Dim limite = DateTime.Now.AddSeconds(secondi)
