@@ -48,12 +48,7 @@ Partial Public Class Principale
         ProvaInternet()
         ControlloSfondo()
         ControlloMySql()
-        If TextBoxiSystem.Text = "1" And Not File.Exists(Application.StartupPath & "\mysqldump.exe") Then
-            ConnessioneInternet()
-            If Connessione And (StatoInternet = 81 Or StatoInternet = 18 Or StatoInternet = 82) And BackgroundWorker7.IsBusy = False Then
-                BackgroundWorker7.RunWorkerAsync()
-            End If
-        End If
+        If Not BackgroundWorker1.IsBusy Then ControlloMysqldump()
 
         GestioneToolStripMenuItem.Enabled = True
         SituazioneUfficioToolStripMenuItem.Enabled = True
@@ -414,6 +409,18 @@ L0:
     End Sub
 #End Region
 #Region "Download_mysqldump.exe"
+    'Un solo scaricamento alla volta su TCP00: mysqldump.exe dopo MySql.Data.dll
+    Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        ControlloMysqldump()
+    End Sub
+    Private Sub ControlloMysqldump()
+        If TextBoxiSystem.Text = "1" And Not File.Exists(Application.StartupPath & "\mysqldump.exe") Then
+            ConnessioneInternet()
+            If Connessione And (StatoInternet = 81 Or StatoInternet = 18 Or StatoInternet = 82) And BackgroundWorker7.IsBusy = False Then
+                BackgroundWorker7.RunWorkerAsync()
+            End If
+        End If
+    End Sub
     Private Sub BackgroundWorker7_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker7.DoWork
         'Metodo asincrono scarica File mysqldump.exe
         Call download7()

@@ -79,27 +79,16 @@ Public Class Online
     End Sub
 
     <Fact>
-    Public Sub MySqlDataMancanteVieneScaricatoDalSito()
-        Programma.Installa(Programma.Amministratore)
-        Dim libreria = Programma.Cartella & "/MySql.Data.dll"
-        Using sito As New Sito
-            File.Delete(libreria)
-            Using programma As New Programma
-                programma.AttendiAvvio()
-                Scaricato(sito, "MySql.Data.dll")
-            End Using
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub InModalitaRemotaMysqldumpMancanteVieneScaricato()
+    Public Sub InModalitaRemotaMySqlDataEMysqldumpMancantiVengonoScaricati()
         Programma.Installa(Programma.Amministratore)
         Dim dump = Programma.Cartella & "/mysqldump.exe"
         Using sito As New Sito
+            File.Delete(Programma.Cartella & "/MySql.Data.dll")
             File.Delete(dump)
             Using Programma.Impostazione("iSystem", "1")
                 Using programma As New Programma
                     programma.AttendiAvvio()
+                    Scaricato(sito, "MySql.Data.dll")
                     Scaricato(sito, "mysqldump.exe")
                 End Using
             End Using

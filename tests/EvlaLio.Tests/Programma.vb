@@ -31,6 +31,7 @@ Public NotInheritable Class Programma
     Public Sub New()
         Filo = New Thread(Sub()
                               Try
+                                  NuovoContestoDiSincronizzazione()
                                   EvlaLio.My.MyApplication.Main(New String() {})
                               Catch ex As Exception
                                   Errore = ex
@@ -39,6 +40,16 @@ Public NotInheritable Class Programma
         Filo.SetApartmentState(ApartmentState.STA)
         Filo.IsBackground = True
         Filo.Start()
+    End Sub
+
+    ' Mono's WindowsFormsSynchronizationContext posts (a BackgroundWorker's RunWorkerCompleted, say) to one
+    ' control, made on the first thread that used it. Each start here has a thread of its own, as each start
+    ' of the program has a process of its own: the control is made anew on it.
+    Private Shared Sub NuovoContestoDiSincronizzazione()
+        Dim campo = GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", BindingFlags.NonPublic Or BindingFlags.Static)
+        Dim controllo As New Control
+        controllo.CreateControl()
+        campo.SetValue(Nothing, controllo)
     End Sub
 
     ''' <summary>A new Database.mdb beside the program, made from src/Database.sql as the build does.</summary>
