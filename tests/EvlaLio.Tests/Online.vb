@@ -75,7 +75,13 @@ Public Class Online
     ''' <summary>Waits until the program has downloaded this file of the site beside itself.</summary>
     Private Shared Sub Scaricato(ByVal sito As Sito, ByVal nome As String)
         Dim pubblicato = File.ReadAllBytes(sito.Software & "/" & nome)
-        Programma.Attendi(Function() File.Exists(Programma.Cartella & "/" & nome) AndAlso File.ReadAllBytes(Programma.Cartella & "/" & nome).SequenceEqual(pubblicato), nome & " scaricato")
+        Programma.Attendi(Function()
+                              Try
+                                  Return File.ReadAllBytes(Programma.Cartella & "/" & nome).SequenceEqual(pubblicato)
+                              Catch ex As IOException ' not there yet, or still being written by the download
+                                  Return False
+                              End Try
+                          End Function, nome & " scaricato")
     End Sub
 
     <Fact>
