@@ -14,9 +14,8 @@ Public Class Backup
         Dim str1 As String
         Dim str As String
         Dim strCMD As String
-        ' The dialog result is not read, so only the SelectedPath check decides whether to go on.
-        FolderBrowserDialog1.ShowDialog()
-        If FolderBrowserDialog1.SelectedPath <> "" Then
+        ' Only a folder chosen with OK lets the export go on.
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK And FolderBrowserDialog1.SelectedPath <> "" Then
             ' "1" selects remote mode: ask first, then dump the server and copy the local file.
             If Principale.TextBoxiSystem.Text = "1" Then
                 Dim response As Integer
@@ -25,11 +24,16 @@ Public Class Backup
                     If System.IO.File.Exists(Application.StartupPath & "\mysqldump.exe") Then
                         ' Timestamp parts are not zero-padded, so month 3, day 5, hour 9 add "359"
                         ' to the name.
-                        strCMD = Chr(34) & Application.StartupPath & "\mysqldump.exe" & Chr(34) & " --user=" & QuoteArg(Principale.TextBoxiUser.Text) & " --password=" & QuoteArg(Principale.TextBoxiPassword.Text) & " --host=" & QuoteArg(Principale.TextBoxiIndirizzo.Text) & " " & QuoteArg(Principale.TextBoxiDatabase.Text) & " -r " & Chr(34) & FolderBrowserDialog1.SelectedPath & "\Database" & DateTime.Now.Year.ToString & DateTime.Now.Month.ToString & DateTime.Now.Day.ToString & DateTime.Now.Hour.ToString & DateTime.Now.Minute.ToString & DateTime.Now.Second.ToString & ".sql" & Chr(34)
+                        strCMD = "--user=" & QuoteArg(Principale.TextBoxiUser.Text) & " --password=" & QuoteArg(Principale.TextBoxiPassword.Text) & " --host=" & QuoteArg(Principale.TextBoxiIndirizzo.Text) & " " & QuoteArg(Principale.TextBoxiDatabase.Text) & " -r " & Chr(34) & FolderBrowserDialog1.SelectedPath & "\Database" & DateTime.Now.Year.ToString & DateTime.Now.Month.ToString & DateTime.Now.Day.ToString & DateTime.Now.Hour.ToString & DateTime.Now.Minute.ToString & DateTime.Now.Second.ToString & ".sql" & Chr(34)
                         ' Runs hidden and waits for the dump tool to exit before the local copy
-                        ' starts.
-                        Shell(strCMD, AppWinStyle.Hide, True)
-                        Principale.OneSave = 1
+                        ' starts; only a dump that ends without error counts as saved.
+                        Dim dump As Process = Process.Start(New ProcessStartInfo(Application.StartupPath & "\mysqldump.exe", strCMD) With {.WindowStyle = ProcessWindowStyle.Hidden})
+                        dump.WaitForExit()
+                        If dump.ExitCode = 0 Then
+                            Principale.OneSave = 1
+                        Else
+                            MsgBox("ATTENZIONE!!!" & Chr(13) & "I dati del server remoto non sono stati esportati.", MsgBoxStyle.Critical)
+                        End If
                     Else
                         MsgBox("Impossibile trovare il file" & vbCrLf & Application.StartupPath & "\mysqldump.exe!!!", MsgBoxStyle.Critical)
                     End If

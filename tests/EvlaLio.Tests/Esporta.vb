@@ -90,4 +90,20 @@ Public Class Esporta
         Assert.Matches("INSERT INTO `Table19` VALUES\s*\(7,'Sfondo','SfondoBase'\);", dump)
         Assert.Equal(File.ReadAllBytes(Programma.Database), File.ReadAllBytes(Directory.GetFiles(destinazione, "Database*.mdb").Single()))
     End Sub
+
+    <Fact>
+    Public Sub InModalitaRemotaUnDumpNonRiuscitoLoDice()
+        Programma.Installa(Programma.Amministratore)
+        Dim destinazione = Programma.NuovaCartella()
+        Using remoto = Programma.Impostazione("iSystem", "1"), password = Programma.Impostazione("iPassword", "sbagliata")
+            Using programma As New Programma
+                Dim backup = AvviaEsporta(programma)
+                programma.ScegliCartella(backup.FolderBrowserDialog1, destinazione)
+                programma.Rispondi("Yes")
+                Assert.Equal("ATTENZIONE!!!" & vbCr & "I dati del server remoto non sono stati esportati.", programma.Rispondi("OK"))
+                Programma.Attendi(Function() Directory.GetFiles(destinazione, "Database*.mdb").Any(), "la copia del database")
+                Assert.Equal(0, programma.Principale.OneSave)
+            End Using
+        End Using
+    End Sub
 End Class
