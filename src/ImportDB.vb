@@ -139,22 +139,29 @@ Partial Public Class ImportDB
         Try
             If Directory.Exists(Principale.TextBox5.Text.Replace("\Database.mdb", "") & "\Item") Then
                 ' The existing Item folder is renamed before the user picks a source, so the copy
-                ' below always writes into a new, empty Item folder rather than merging. The
-                ' rename happens even if the copy is later skipped.
+                ' below always writes into a new, empty Item folder rather than merging. If the
+                ' copy is then skipped, the old folder is put back.
                 My.Computer.FileSystem.RenameDirectory(Principale.TextBox5.Text.Replace("\Database.mdb", "") & "\Item", "Item" & strDateLine)
             End If
 
-            FolderBrowserDialog1.ShowDialog()
-            selectedPath = FolderBrowserDialog1.SelectedPath
+            If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then selectedPath = FolderBrowserDialog1.SelectedPath Else selectedPath = ""
             ' This is only a name check: any path containing "Item" is accepted without asking.
-            If selectedPath.Contains("Item") Then
+            If selectedPath = "" Then
+                'Nessuna cartella scelta: nulla da copiare
+            ElseIf selectedPath.Contains("Item") Then
                 My.Computer.FileSystem.CopyDirectory(selectedPath, Principale.TextBox5.Text.Replace("\Database.mdb", "") & "\Item", True)
             Else
                 If MsgBox("Attenzione! La cartella selezionata potrebbe non essere corretta. Comtinuare ugualmente?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     My.Computer.FileSystem.CopyDirectory(selectedPath, Principale.TextBox5.Text.Replace("\Database.mdb", "") & "\Item", True)
                 End If
             End If
-            MsgBox("Importazione delle immagini completata.", MsgBoxStyle.Information)
+            If Directory.Exists(Principale.TextBox5.Text.Replace("\Database.mdb", "") & "\Item") Then
+                MsgBox("Importazione delle immagini completata.", MsgBoxStyle.Information)
+            Else
+                Dim vecchia As String = Principale.TextBox5.Text.Replace("\Database.mdb", "") & "\Item" & strDateLine
+                If Directory.Exists(vecchia) Then My.Computer.FileSystem.RenameDirectory(vecchia, "Item")
+                MsgBox("Operazione Annullata!" & Chr(13) & "Le immagini non sono state importate.", MsgBoxStyle.Information)
+            End If
         Catch ex As Exception
             ' Any failure in the rename or copy ends here, and a folder already renamed stays
             ' renamed.
@@ -194,6 +201,8 @@ Partial Public Class ImportDB
         Dim Legg As StreamReader
         Dim ordine As MySqlCommand
         Dim adapter As MySqlDataAdapter
+        Dim NonImportati As Integer = 0
+        Dim Errore As String = ""
 
 
         If File.Exists(FileSelezionato) Then
@@ -219,11 +228,13 @@ Partial Public Class ImportDB
                     If connessione.State = ConnectionState.Closed Then connessione.Open()
                     ordine = New MySqlCommand(Comando, connessione)
 
-                    ' A failing INSERT is ignored and the loop moves on, with no count of
-                    ' failures.
+                    ' A failing INSERT does not stop the loop: the failures are counted and told
+                    ' at the end.
                     Try
                         adapter = ordine.ExecuteScalar()
                     Catch ex As Exception
+                        NonImportati += 1
+                        Errore = ex.Message
                     End Try
                     If connessione.State = ConnectionState.Open Then connessione.Close()
 
@@ -231,11 +242,16 @@ Partial Public Class ImportDB
                 Comando = ""
                 Linea = Legg.ReadLine()
             Loop
+            Legg.Close()
         Else
             MsgBox("File non trovato!", MsgBoxStyle.Critical)
         End If
 
-        MsgBox("Importazione Terminata.", MsgBoxStyle.Information)
+        If NonImportati = 0 Then
+            MsgBox("Importazione Terminata.", MsgBoxStyle.Information)
+        Else
+            MsgBox("ATTENZIONE!!!" & vbCrLf & NonImportati & " comandi non sono stati importati." & vbCrLf & Errore, MsgBoxStyle.Critical)
+        End If
     End Sub
 
     Private Sub importa()

@@ -106,4 +106,34 @@ Public Class Importa
         Assert.Equal({"occhiale1.jpg", "occhiale2.jpg"}, Directory.GetFiles(rinominata).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n))
         Assert.Equal({"montatura1.jpg", "montatura2.jpg"}, Directory.GetFiles(Programma.Cartella & "/Item").Select(AddressOf Path.GetFileName).OrderBy(Function(n) n))
     End Sub
+
+    ' Cancelling the choice of the pictures folder, or declining a folder not named Item, leaves the old
+    ' Item folder where it was.
+    <Fact>
+    Public Sub SenzaImmaginiScelteLaCartellaItemResta()
+        Programma.Installa(Programma.Amministratore)
+        Esporta.Immagini(True)
+        For Each vecchia In Directory.GetDirectories(Programma.Cartella, "ItemOLD*")
+            Directory.Delete(vecchia, True)
+        Next
+        Dim altra = Programma.NuovaCartella()
+        Using programma As New Programma
+            Dim importa = AvviaImporta(programma)
+            programma.AnnullaFile(importa.OpenFileDialog1)
+            programma.Rispondi("OK")
+            programma.Rispondi("Yes")
+            programma.ScegliCartella(importa.FolderBrowserDialog1, Nothing)
+            Assert.Equal("Operazione Annullata!" & vbCr & "Le immagini non sono state importate.", programma.Rispondi("OK"))
+
+            importa = AvviaImporta(programma)
+            programma.AnnullaFile(importa.OpenFileDialog1)
+            programma.Rispondi("OK")
+            programma.Rispondi("Yes")
+            programma.ScegliCartella(importa.FolderBrowserDialog1, altra)
+            Assert.StartsWith("Attenzione! La cartella selezionata", programma.Rispondi("No"))
+            Assert.Equal("Operazione Annullata!" & vbCr & "Le immagini non sono state importate.", programma.Rispondi("OK"))
+        End Using
+        Assert.Empty(Directory.GetDirectories(Programma.Cartella, "ItemOLD*"))
+        Assert.Equal({"occhiale1.jpg", "occhiale2.jpg"}, Directory.GetFiles(Programma.Cartella & "/Item").Select(AddressOf Path.GetFileName).OrderBy(Function(n) n))
+    End Sub
 End Class

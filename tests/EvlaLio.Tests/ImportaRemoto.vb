@@ -9,9 +9,9 @@ Public Class ImportaRemoto
 
     ''' <summary>
     ''' Opzioni > Database > Importa in remote mode with this .sql file (Nothing: the choice is
-    ''' cancelled), leaving the .mdb as it is.
+    ''' cancelled), leaving the .mdb as it is; esito is the start of the message on the .sql import.
     ''' </summary>
-    Private Shared Sub Importa(ByVal dump As String)
+    Private Shared Sub Importa(ByVal dump As String, Optional ByVal esito As String = "Importazione Terminata.")
         Using programma As New Programma
             Dim importa = EvlaLio.Tests.Importa.AvviaImporta(programma)
             Assert.Equal("1) Importare il file .sql", programma.Rispondi("OK"))
@@ -20,7 +20,7 @@ Public Class ImportaRemoto
                 Assert.Equal("Il file selezionato è stato rimosso.", programma.Rispondi("OK"))
             Else
                 programma.ScegliFile(importa.OpenFileDialog2, dump)
-                Assert.Equal("Importazione Terminata.", programma.Rispondi("OK"))
+                Assert.StartsWith(esito, programma.Rispondi("OK"))
                 Assert.Equal("Importazione Remota Terminata.", programma.Rispondi("OK"))
             End If
             Assert.Equal("2) Importare il file .mdb", programma.Rispondi("OK"))
@@ -78,5 +78,16 @@ Public Class ImportaRemoto
             Importa(Nothing)
         End Using
         Assert.Equal("5	Resta", Programma.MySql("SELECT * FROM Utente"))
+    End Sub
+
+    <Fact>
+    Public Sub UnaRigaNonImportataVieneDetta()
+        Programma.Installa(Programma.Amministratore)
+        Using Programma.Impostazione("iSystem", "1")
+            Importa(NuovoFile("righe.sql", "INSERT INTO `Utente` VALUES (1,'Mario Rossi','RSSMRA80A01H501U','segreta','Amministratore','SI','in più');" & vbLf &
+                                           "INSERT INTO `Table19` (ID,CODICE,CampoA1) VALUES (7,'Sfondo','SfondoBase');" & vbLf),
+                    "ATTENZIONE!!!" & vbCrLf & "1 comandi non sono stati importati.")
+        End Using
+        Assert.Equal("#7	Sfondo	SfondoBase", Righe())
     End Sub
 End Class
