@@ -59,6 +59,9 @@ Public Class RiattivaUtente
         Exit Sub
 
 L0:
+        If objConnection.State = ConnectionState.Open Then
+            objConnection.Close()
+        End If
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             Dim Riga As String = Application.StartupPath & "\Error.log"
@@ -70,8 +73,7 @@ L0:
     End Sub
 
     ''' <summary>
-    ''' Any exception here only closes the connection; the user sees no message and the list is not
-    ''' reloaded.
+    ''' Any exception here closes the connection, tells the user and reloads the list.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
@@ -137,6 +139,8 @@ L0:
             If objConnection.State = ConnectionState.Open Then
                 objConnection.Close()
             End If
+            MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
+            riempilista()
         End Try
 
     End Sub

@@ -25,4 +25,20 @@ Public Class Riattiva
             Assert.Equal("0", Programma.Sql("SELECT count(*) FROM Utente WHERE Attivo='NO'"))
         End Using
     End Sub
+
+    ' A database without Personale: the reactivation stops there, and the user is told.
+    <Fact>
+    Public Sub UnErroreNellaRiattivazioneVieneDetto()
+        Programma.Installa(Programma.Amministratore, "Sara Neri,NRESRA70D50H501Z,sara,Operatore,NO")
+        Programma.Sql("DROP TABLE Personale")
+        Using programma As New Programma
+            programma.AttendiAvvio()
+            programma.Menu(programma.Principale.ToolStripMenuItem52)
+            Dim lista = programma.Finestra(Of EvlaLio.RiattivaUtente)()
+            lista.Invoke(Sub() lista.DataGridView1.CurrentCell = lista.DataGridView1(1, 0))
+            Programma.Premi(lista.Button1)
+            Assert.StartsWith("Unexpected error", programma.Rispondi("OK"))
+            Programma.Attendi(Function() lista.DataGridView1.RowCount = 0, "la lista aggiornata")
+        End Using
+    End Sub
 End Class
