@@ -36,9 +36,9 @@ Partial Public Class ImportDB
             ' Any exception leads here, not only a missing table. If the server could not be
             ' reached, this Open throws again and the error leaves the method.
             If ConnessioneMySql.State = ConnectionState.Closed Then ConnessioneMySql.Open()
-            ' If TabCodaCaricoCodBar already exists, this CREATE throws and TabCodaStampaCodBar is
-            ' not created on this run.
-            query = "create table TabCodaCaricoCodBar (ID INTEGER NOT NULL AUTO_INCREMENT primary key, CODBAR VARCHAR(255), Modello VARCHAR(255), Colore VARCHAR(255), Prezzo double(19,2), Linea VARCHAR(255))"
+            ' TabCodaCaricoCodBar may already exist: then it is kept, and TabCodaStampaCodBar is
+            ' still created.
+            query = "create table IF NOT EXISTS TabCodaCaricoCodBar (ID INTEGER NOT NULL AUTO_INCREMENT primary key, CODBAR VARCHAR(255), Modello VARCHAR(255), Colore VARCHAR(255), Prezzo double(19,2), Linea VARCHAR(255))"
             SQLCmd = New MySqlCommand(query, ConnessioneMySql)
             i3 = SQLCmd.ExecuteScalar
 
@@ -98,17 +98,20 @@ Partial Public Class ImportDB
                 query = "SELECT Distinct(Merce),ID FROM Materiale ORDER BY ID DESC"
                 SQLCommand2 = New MySqlCommand(query, ConnessioneMySql)
                 reader2 = SQLCommand2.ExecuteReader()
+                ' The rows are read first, so that the deletes run with no reader open on the
+                ' connection.
+                Dim righe As New DataTable
+                righe.Load(reader2)
                 ' The loop runs Riga1 times, which is the number of rows whose Merce is not null.
                 For j = 0 To (Riga1 - 1) Step 1
-                    reader2.Read()
 
 
-                    ' Deletes every other row with the same Merce as the current one, keyed by its
-                    ' ID.
-                    query = "DELETE FROM Materiale WHERE Merce=@Merce AND ID<>@ID"
+                    ' Deletes the older rows with the same Merce as the current one, keyed by its
+                    ' ID: rows come newest first, so the newest row of each Merce stays.
+                    query = "DELETE FROM Materiale WHERE Merce=@Merce AND ID<@ID"
                     SQLCommand3 = New MySqlCommand(query, ConnessioneMySql)
-                    SQLCommand3.Parameters.AddWithValue("@Merce", reader2.Item(0).ToString)
-                    SQLCommand3.Parameters.AddWithValue("@ID", reader2.Item(1).ToString)
+                    SQLCommand3.Parameters.AddWithValue("@Merce", righe.Rows(j).Item(0).ToString)
+                    SQLCommand3.Parameters.AddWithValue("@ID", righe.Rows(j).Item(1).ToString)
                     i31 = SQLCommand3.ExecuteScalar
 
 
