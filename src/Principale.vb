@@ -340,7 +340,8 @@ Partial Public Class Principale
             'Altrimenti non dovrebbe fare nulla
         Else
             ConnessioneInternet()
-            If Connessione And (StatoInternet = 81 Or StatoInternet = 18 Or StatoInternet = 82) Then
+            'Collegato via modem (1) o via LAN (2)
+            If Connessione And (StatoInternet And 3) <> 0 Then
                 If BackgroundWorker1.IsBusy = False Then
                     BackgroundWorker1.RunWorkerAsync()
                 End If
@@ -397,6 +398,7 @@ Partial Public Class Principale
         End If
         If objConnection.State = ConnectionState.Open Then objConnection.Close()
 L0:
+        If objConnection.State = ConnectionState.Open Then objConnection.Close()
         If Err.Number <> 0 Then
 
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
@@ -416,7 +418,7 @@ L0:
     Private Sub ControlloMysqldump()
         If TextBoxiSystem.Text = "1" And Not File.Exists(Application.StartupPath & "\mysqldump.exe") Then
             ConnessioneInternet()
-            If Connessione And (StatoInternet = 81 Or StatoInternet = 18 Or StatoInternet = 82) And BackgroundWorker7.IsBusy = False Then
+            If Connessione And (StatoInternet And 3) <> 0 And BackgroundWorker7.IsBusy = False Then
                 BackgroundWorker7.RunWorkerAsync()
             End If
         End If
@@ -466,15 +468,16 @@ L0:
 
             If NumeroVagg < Int(Int(TesoSplittato(0).ToString)) Then
                 ConnessioneInternet()
-                If Connessione And (StatoInternet = 81 Or StatoInternet = 18 Or StatoInternet = 82 Or StatoInternet = 86) Then
+                If Connessione And (StatoInternet And 3) <> 0 Then
                     If BackgroundWorker2.IsBusy = False Then
                         BackgroundWorker2.RunWorkerAsync()
                     End If
+                    'Registrato solo quando l'aggiornamento parte: altrimenti si riprova al prossimo avvio
+                    MODVaggDB(Int(Int(TesoSplittato(0).ToString)))
                 Else
                     MsgBox("ATTENZIONE!!!" & vbCr & "Impossibile trovare il file Aggiornamenti" & vbCr & "La funzione Aggiornamento sarà inattiva." & vbCr & vbCr & "Per risolvere il problema collegare i pc ad internet e riavviare il software." & vbCr & "oppure contattare il fornitore al numero 0999/123456", 16)
                     AggiornamentoSoftwareToolStripMenuItem.Enabled = False
                 End If
-                MODVaggDB(Int(Int(TesoSplittato(0).ToString)))
                 Exit Sub
             End If
         Catch ex As Exception
