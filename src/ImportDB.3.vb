@@ -130,7 +130,7 @@ Trap:
             Principale.ToolStripMenuItem52.Enabled = False
             Principale.ToolStripMenuItem52.Visible = True
             Principale.ElencoUtentiToolStripMenuItem.Enabled = False
-            sql = "SELECT Nome FROM Utente"
+            sql = "SELECT Nome FROM Utente WHERE Attivo='SI'"
             Dim cmdn As OleDbCommand = New OleDbCommand(sql, objConnection)
             Dim rdn As OleDbDataReader = cmdn.ExecuteReader
             rdn.Read()
