@@ -146,11 +146,9 @@ Partial Public Class ImportDB
 
             If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then selectedPath = FolderBrowserDialog1.SelectedPath Else selectedPath = ""
             ' This is only a name check: any path containing "Item" is accepted without asking.
-            If selectedPath = "" Then
-                'Nessuna cartella scelta: nulla da copiare
-            ElseIf selectedPath.Contains("Item") Then
+            If selectedPath.Contains("Item") Then
                 My.Computer.FileSystem.CopyDirectory(selectedPath, Principale.TextBox5.Text.Replace("\Database.mdb", "") & "\Item", True)
-            Else
+            ElseIf selectedPath <> "" Then
                 If MsgBox("Attenzione! La cartella selezionata potrebbe non essere corretta. Comtinuare ugualmente?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     My.Computer.FileSystem.CopyDirectory(selectedPath, Principale.TextBox5.Text.Replace("\Database.mdb", "") & "\Item", True)
                 End If
