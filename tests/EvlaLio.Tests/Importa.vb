@@ -83,6 +83,15 @@ Public Class Importa
         Assert.Equal(prima, File.ReadAllBytes(Programma.Database))
     End Sub
 
+    ''' <summary>Importa with no database chosen, then Yes to the pictures, from this folder (Nothing: cancelled).</summary>
+    Private Shared Sub ImportaImmagini(ByVal programma As Programma, ByVal cartella As String)
+        Dim importa = AvviaImporta(programma)
+        programma.AnnullaFile(importa.OpenFileDialog1)
+        programma.Rispondi("OK")
+        programma.Rispondi("Yes")
+        programma.ScegliCartella(importa.FolderBrowserDialog1, cartella)
+    End Sub
+
     <Fact>
     Public Sub LeImmaginiImportateSostituisconoLaCartellaItem()
         Programma.Installa(Programma.Amministratore)
@@ -95,11 +104,7 @@ Public Class Importa
             Directory.Delete(vecchia, True)
         Next
         Using programma As New Programma
-            Dim importa = AvviaImporta(programma)
-            programma.AnnullaFile(importa.OpenFileDialog1)
-            programma.Rispondi("OK")
-            programma.Rispondi("Yes")
-            programma.ScegliCartella(importa.FolderBrowserDialog1, nuove)
+            ImportaImmagini(programma, nuove)
             Assert.Equal("Importazione delle immagini completata.", programma.Rispondi("OK"))
         End Using
         Dim rinominata = Directory.GetDirectories(Programma.Cartella, "ItemOLD*").Single()
@@ -118,18 +123,10 @@ Public Class Importa
         Next
         Dim altra = Programma.NuovaCartella()
         Using programma As New Programma
-            Dim importa = AvviaImporta(programma)
-            programma.AnnullaFile(importa.OpenFileDialog1)
-            programma.Rispondi("OK")
-            programma.Rispondi("Yes")
-            programma.ScegliCartella(importa.FolderBrowserDialog1, Nothing)
+            ImportaImmagini(programma, Nothing)
             Assert.Equal("Operazione Annullata!" & vbCr & "Le immagini non sono state importate.", programma.Rispondi("OK"))
 
-            importa = AvviaImporta(programma)
-            programma.AnnullaFile(importa.OpenFileDialog1)
-            programma.Rispondi("OK")
-            programma.Rispondi("Yes")
-            programma.ScegliCartella(importa.FolderBrowserDialog1, altra)
+            ImportaImmagini(programma, altra)
             Assert.StartsWith("Attenzione! La cartella selezionata", programma.Rispondi("No"))
             Assert.Equal("Operazione Annullata!" & vbCr & "Le immagini non sono state importate.", programma.Rispondi("OK"))
         End Using
