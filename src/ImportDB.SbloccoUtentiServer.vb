@@ -91,12 +91,9 @@ Trap:
         Dim rd As OleDbDataReader
         Dim sql As String
         Dim cmd As OleDbCommand
-        Dim cmdTS As OleDbCommand = New OleDbCommand
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
-        cmdTS.Connection = objConnection
         Dim val_stringa As String
         Dim nUte As Integer
-        Dim dat As OleDbDataAdapter
         sql = "SELECT count(*) FROM Utente WHERE Attivo='SI'"
         cmd = New OleDbCommand(sql, objConnection)
         rd = cmd.ExecuteReader
@@ -141,8 +138,7 @@ Trap:
             nome = nome.Replace("'", "''")
             sql = "UPDATE Utente2 SET Nome = '" & nome & "' WHERE ID=1"
             cmdN = New OleDbCommand(sql, objConnection)
-            Dim datN As OleDbDataAdapter
-            datN = cmdN.ExecuteScalar
+            cmdN.ExecuteScalar()
             sql = "SELECT count(*) FROM Utente WHERE Attivo='NO'"
             Dim cmdU As OleDbCommand = New OleDbCommand(sql, objConnection)
             Dim rdU As OleDbDataReader = cmdU.ExecuteReader
@@ -160,7 +156,7 @@ Trap:
             ' so 9:05 is stored as "9:5".
             sql = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','L''Utente Amministratore ha aviato il Software','" & val_stringa & "');"
             Dim cogn As OleDbCommand = New OleDbCommand(sql, objConnection)
-            dat = cogn.ExecuteScalar
+            cogn.ExecuteScalar()
         ElseIf nUte > 1 Then
             Principale.ToolStripMenuItem47.Enabled = True
             Principale.ToolStripMenuItem48.Enabled = False
@@ -201,9 +197,8 @@ Trap:
         ' that lacks some of them. The backticks quote each name as a MySQL identifier.
         Dim str As String = "DROP TABLE IF EXISTS `StatisticheBilancio`,`StatisticheClienti`,`RicevuteFiscali`,`IntestazioneRicevutaFiscale`,`ContenutoRicevutaFiscale`,`Abbonamenti`,`ClienteRicevutaFiscale`,`ABBControlP`,`ABBControlS`,`AggiornamentiV`, `Allarme`, `Anagrafica`, `ARTIVA`, `ClienteDDT`, `ClienteFattura`, `ClienteFatturaR`, `ClienteOrdinazione`, `ClientePreventivo`, `Comuni`, `ContattiFornitori`, `ContenutoDDT`, `ContenutoFattura`, `ContenutoFatturaR`, `ContenutoOrdinazione`, `ContenutoPreventivo`, `DatiDDT`, `DatiFatture`, `DatiHardware`, `DatiMail`, `DatiOrdinazione`, `DatiPreventivi`, `DatiSoftware`, `DDT`, `DettaglioLenteDX`, `DettaglioLenteSX`, `DettaglioMontatura`, `Dipendenti`, `Fatture`, `FattureR`, `Fornitori`, `TORVALIOOpzioni`, `IntestazioneDDT`, `IntestazioneFattura`, `IntestazioneFatturaR`, `IntestazioneOrdinazione`, `IntestazionePreventivi`, `IvaFatture`, `IvaFattureR`, `IvaOrdinazioni`, `IvaPreventivi`, `IvaRicFisc`, `LentineScheda`, `LentiOcchialiDX`, `LentiOcchialiSX`, `Listini`, `ListiniV`, `Magazzino`, `Materiale`, `Merce`, `Misura`, `Montature`, `Movimenti`, `Occhiali`, `Operazioni`, `OpzioniIva`, `Ordinazioni`, `Pagamento`, `PermessoListini`, `Preventivi`, `Privacy`, `Rappresentanti`, `ReteOnLine`, `Scadenzario`, `Scheda21Punti`, `ScontiFornitori`, `SetPointFidelity`, `SMTP`, `StatCli`, `TABAGG`, `TabCodaCaricoCodBar`, `TabCodaStampaCodBar`, `Table01`, `Table02`, `Table03`, `Table03RF`, `Table04`, `Table05`, `Table06`, `Table07`, `Table08`, `Table09`, `Table10`, `Table11`, `Table12`, `Table13`, `Table14`, `Table15`, `Table16`, `Table17`, `Table18`, `Table19`, `Table20`, `TABNumeroV`, `TabPrivacy`, `TessereFidelity`, `Utente`, `Utente2`, `Visite`;"
         Dim cmd1 As MySqlCommand = New MySqlCommand(str, myConnectM)
-        Dim dat As MySqlDataAdapter
         ' ExecuteScalar only runs the statement here; a DROP returns no row.
-        dat = cmd1.ExecuteScalar
+        cmd1.ExecuteScalar()
         If myConnectM.State = ConnectionState.Open Then myConnectM.Close()
     End Sub
 

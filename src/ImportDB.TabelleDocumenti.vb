@@ -13,7 +13,6 @@ Partial Public Class ImportDB
     ''' is created with the schema below.
     ''' </summary>
     Private Sub i2TabReteOnLine()
-        Dim myAdapter As MySqlDataAdapter
         Dim sSql As String
         Dim mConnection As MySqlConnection
 
@@ -56,7 +55,7 @@ Partial Public Class ImportDB
             ' ID is a plain primary key without AUTO_INCREMENT, so every insert must supply its
             ' own unique ID.
             Dim lcmd As New MySqlCommand(sSql, mConnection)
-            myAdapter = lcmd.ExecuteScalar
+            lcmd.ExecuteScalar()
             If mConnection.State = ConnectionState.Open Then mConnection.Close()
         End Try
 
@@ -66,7 +65,6 @@ Partial Public Class ImportDB
     ''' has to run first; otherwise the ALTER throws out of the Catch.
     ''' </summary>
     Private Sub i2TabFattureR3()
-        Dim myAdapter As MySqlDataAdapter
         Dim sSql As String
         Dim mConnection As MySqlConnection
 
@@ -104,7 +102,7 @@ Partial Public Class ImportDB
             sSql = "alter table FattureR add column NumeroRBis VARCHAR(255)"
             ' No default is given, so existing rows get NULL in NumeroRBis.
             Dim lcmd As New MySqlCommand(sSql, mConnection)
-            myAdapter = lcmd.ExecuteScalar
+            lcmd.ExecuteScalar()
             If mConnection.State = ConnectionState.Open Then mConnection.Close()
         End Try
 
@@ -114,7 +112,6 @@ Partial Public Class ImportDB
     ''' exist.
     ''' </summary>
     Private Sub i2TabFattureR2()
-        Dim myAdapter As MySqlDataAdapter
         Dim sSql As String
         Dim mConnection As MySqlConnection
 
@@ -150,7 +147,7 @@ Partial Public Class ImportDB
             sSql = "alter table FattureR add column NumeroR int default 0"
             ' DEFAULT 0 fills NumeroR with 0 on every existing row instead of NULL.
             Dim lcmd As New MySqlCommand(sSql, mConnection)
-            myAdapter = lcmd.ExecuteScalar
+            lcmd.ExecuteScalar()
             If mConnection.State = ConnectionState.Open Then mConnection.Close()
         End Try
 
@@ -160,7 +157,6 @@ Partial Public Class ImportDB
     ''' Only RicevuteFiscali is probed. If it exists, the three companion tables are not checked.
     ''' </summary>
     Private Sub i2TabRicFisc()
-        Dim myAdapter As MySqlDataAdapter
         Dim sSql As String
         Dim mConnection As MySqlConnection
 
@@ -203,7 +199,7 @@ Partial Public Class ImportDB
             sSql += " SIM int, ARTIVA VARCHAR(50), Numerazione VARCHAR(50))"
 
             Dim lcmd As New MySqlCommand(sSql, mConnection)
-            myAdapter = lcmd.ExecuteScalar
+            lcmd.ExecuteScalar()
 
 
             ' Fattura is the primary key here, so there is one client row per document number and
@@ -213,7 +209,7 @@ Partial Public Class ImportDB
             sSql += "CAP VARCHAR(255),Piva VARCHAR(255),CF VARCHAR(255),Stato VARCHAR(255),Provincia VARCHAR(255),Intestazione VARCHAR(255))"
 
             Dim lcmdI As New MySqlCommand(sSql, mConnection)
-            myAdapter = lcmdI.ExecuteScalar
+            lcmdI.ExecuteScalar()
 
 
             ' Many rows may share a Fattura, each with its own AUTO_INCREMENT ID. DOUBLE(19,2)
@@ -224,7 +220,7 @@ Partial Public Class ImportDB
             sSql += "Sconto double(19,2),CODICE VARCHAR(255))"
 
             Dim lcmdII As New MySqlCommand(sSql, mConnection)
-            myAdapter = lcmdII.ExecuteScalar
+            lcmdII.ExecuteScalar()
 
 
             ' This table has no key, so several rows may share a Fattura. Its column is spelled
@@ -235,7 +231,7 @@ Partial Public Class ImportDB
             sSql += "Stato VARCHAR(255),Piva VARCHAR(255),CF VARCHAR(255),Reg VARCHAR(255),Logo VARCHAR(255))"
 
             Dim lcmdIII As New MySqlCommand(sSql, mConnection)
-            myAdapter = lcmdIII.ExecuteScalar
+            lcmdIII.ExecuteScalar()
 
             If mConnection.State = ConnectionState.Open Then mConnection.Close()
         End Try
@@ -247,7 +243,6 @@ Partial Public Class ImportDB
     ''' i2TabFattureR3, which only add columns to FattureR.
     ''' </summary>
     Private Sub i2TabFattureR()
-        Dim myAdapter As MySqlDataAdapter
         Dim sSql As String
         Dim mConnection As MySqlConnection
 
@@ -288,7 +283,7 @@ Partial Public Class ImportDB
             sSql += " SIM int, ARTIVA VARCHAR(50), Numerazione VARCHAR(50))"
 
             Dim lcmd As New MySqlCommand(sSql, mConnection)
-            myAdapter = lcmd.ExecuteScalar
+            lcmd.ExecuteScalar()
 
 
             ' Fattura is the primary key here, while in ContenutoFatturaR and IntestazioneFatturaR
@@ -298,7 +293,7 @@ Partial Public Class ImportDB
             sSql += "CAP VARCHAR(255),Piva VARCHAR(255),CF VARCHAR(255),Stato VARCHAR(255),Provincia VARCHAR(255),Intestazione VARCHAR(255))"
 
             Dim lcmdI As New MySqlCommand(sSql, mConnection)
-            myAdapter = lcmdI.ExecuteScalar
+            lcmdI.ExecuteScalar()
 
 
             sSql = "create table ContenutoFatturaR (ID INTEGER NOT NULL AUTO_INCREMENT primary key ,Fattura int,Descrizione VARCHAR(255),"
@@ -308,7 +303,7 @@ Partial Public Class ImportDB
             sSql += "Sconto Double(19,2),CODICE VARCHAR(255))"
 
             Dim lcmdII As New MySqlCommand(sSql, mConnection)
-            myAdapter = lcmdII.ExecuteScalar
+            lcmdII.ExecuteScalar()
 
 
             sSql = "create table IntestazioneFatturaR (Fattura int,Nome VARCHAR(255),"
@@ -316,7 +311,7 @@ Partial Public Class ImportDB
             sSql += "Stato VARCHAR(255),Piva VARCHAR(255),CF VARCHAR(255),Reg VARCHAR(255),Logo VARCHAR(255))"
 
             Dim lcmdIII As New MySqlCommand(sSql, mConnection)
-            myAdapter = lcmdIII.ExecuteScalar
+            lcmdIII.ExecuteScalar()
 
 
             If mConnection.State = ConnectionState.Open Then mConnection.Close()
@@ -329,7 +324,6 @@ Partial Public Class ImportDB
     ''' exist.
     ''' </summary>
     Private Sub i2TabOrdinazioni()
-        Dim myAdapter As MySqlDataAdapter
         Dim sSql As String
         Dim mConnection As MySqlConnection
 
@@ -365,7 +359,7 @@ Partial Public Class ImportDB
             sSql = "alter table Ordinazioni add column Confermato VARCHAR(255) default 'NO'"
             ' DEFAULT 'NO' sets Confermato to 'NO' on every existing order.
             Dim lcmd As New MySqlCommand(sSql, mConnection)
-            myAdapter = lcmd.ExecuteScalar
+            lcmd.ExecuteScalar()
             If mConnection.State = ConnectionState.Open Then mConnection.Close()
         End Try
 
@@ -376,7 +370,6 @@ Partial Public Class ImportDB
     ''' Catch.
     ''' </summary>
     Private Sub i2TabFornitori()
-        Dim myAdapter As MySqlDataAdapter
         Dim sSql As String
         Dim mConnection As MySqlConnection
 
@@ -411,7 +404,7 @@ Partial Public Class ImportDB
             'Provo a creare la Tabella
             sSql = "alter table Fornitori add column NomeMerce VARCHAR(255)"
             Dim lcmd As New MySqlCommand(sSql, mConnection)
-            myAdapter = lcmd.ExecuteScalar
+            lcmd.ExecuteScalar()
             If mConnection.State = ConnectionState.Open Then mConnection.Close()
         End Try
 
@@ -422,7 +415,6 @@ Partial Public Class ImportDB
     ''' ALTER, since the second query runs only after the column is known to exist.
     ''' </summary>
     Private Sub i2TabVisiteTI()
-        Dim myAdapter As MySqlDataAdapter
         Dim sSql As String
         Dim mConnection As MySqlConnection
 
@@ -473,7 +465,7 @@ Partial Public Class ImportDB
             'Provo a creare la Tabella
             sSql = "alter table Visite add column Sistema VARCHAR(255)"
             Dim lcmd As New MySqlCommand(sSql, mConnection)
-            myAdapter = lcmd.ExecuteScalar
+            lcmd.ExecuteScalar()
             If mConnection.State = ConnectionState.Open Then mConnection.Close()
         End Try
     End Sub
@@ -483,7 +475,6 @@ Partial Public Class ImportDB
     ''' exist.
     ''' </summary>
     Private Sub i2TabVisite()
-        Dim myAdapter As MySqlDataAdapter
         Dim sSql As String
         Dim mConnection As MySqlConnection
 
@@ -519,7 +510,7 @@ Partial Public Class ImportDB
             sSql = "alter table Visite add column DataControllo date"
             ' This is a DATE column with no default, so existing visits get NULL in DataControllo.
             Dim lcmd As New MySqlCommand(sSql, mConnection)
-            myAdapter = lcmd.ExecuteScalar
+            lcmd.ExecuteScalar()
             If mConnection.State = ConnectionState.Open Then mConnection.Close()
         End Try
     End Sub
@@ -529,7 +520,6 @@ Partial Public Class ImportDB
     ''' and Buste checks unless its ALTER throws.
     ''' </summary>
     Private Sub i2TabScadenzario()
-        Dim myAdapter As MySqlDataAdapter
         Dim sSql As String
         Dim mConnection As MySqlConnection
 
@@ -565,7 +555,7 @@ Partial Public Class ImportDB
             sSql = "alter table Scadenzario add column LAC int DEFAULT 0"
             ' DEFAULT 0 sets LAC to 0 on existing rows; VISITA and Buste below do the same.
             Dim lcmd As New MySqlCommand(sSql, mConnection)
-            myAdapter = lcmd.ExecuteScalar
+            lcmd.ExecuteScalar()
             If mConnection.State = ConnectionState.Open Then mConnection.Close()
         End Try
 
@@ -595,7 +585,7 @@ Partial Public Class ImportDB
             'Provo a creare la Tabella
             sSql = "alter table Scadenzario add column VISITA int DEFAULT 0"
             Dim lcmd As New MySqlCommand(sSql, mConnection)
-            myAdapter = lcmd.ExecuteScalar
+            lcmd.ExecuteScalar()
             If mConnection.State = ConnectionState.Open Then mConnection.Close()
         End Try
 
@@ -626,7 +616,7 @@ Partial Public Class ImportDB
             'Provo a creare la Tabella
             sSql = "alter table Scadenzario add column Buste int DEFAULT 0"
             Dim lcmd As New MySqlCommand(sSql, mConnection)
-            myAdapter = lcmd.ExecuteScalar
+            lcmd.ExecuteScalar()
             If mConnection.State = ConnectionState.Open Then mConnection.Close()
         End Try
     End Sub

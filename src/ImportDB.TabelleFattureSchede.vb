@@ -32,7 +32,7 @@ Partial Public Class ImportDB
             Dim myCommand As New MySql.Data.MySqlClient.MySqlCommand(filesql, objConn)
             ' MySQL commits DDL immediately, so a column added here stays even if a later step
             ' fails.
-            Dim reader As MySqlDataAdapter = myCommand.ExecuteScalar
+            myCommand.ExecuteScalar()
             If objConn.State = ConnectionState.Open Then objConn.Close()
         End Try
 
@@ -66,7 +66,7 @@ Partial Public Class ImportDB
             ' written again.
             filesql = "alter table ContenutoFattura add column Prez3 double(19,4)"
             Dim myCommand As New MySql.Data.MySqlClient.MySqlCommand(filesql, objConn)
-            Dim reader As MySqlDataAdapter = myCommand.ExecuteScalar
+            myCommand.ExecuteScalar()
             If objConn.State = ConnectionState.Open Then objConn.Close()
         End Try
         Try
@@ -85,7 +85,7 @@ Partial Public Class ImportDB
             If objConn.State = ConnectionState.Closed Then objConn.Open()
             filesql = "alter table ContenutoFatturaR add column Prez3 double(19,4)"
             Dim myCommand As New MySql.Data.MySqlClient.MySqlCommand(filesql, objConn)
-            Dim reader As MySqlDataAdapter = myCommand.ExecuteScalar
+            myCommand.ExecuteScalar()
             If objConn.State = ConnectionState.Open Then objConn.Close()
         End Try
         Try
@@ -104,7 +104,7 @@ Partial Public Class ImportDB
             If objConn.State = ConnectionState.Closed Then objConn.Open()
             filesql = "alter table ContenutoRicevutaFiscale add column Prez3 double(19,4)"
             Dim myCommand As New MySql.Data.MySqlClient.MySqlCommand(filesql, objConn)
-            Dim reader As MySqlDataAdapter = myCommand.ExecuteScalar
+            myCommand.ExecuteScalar()
             If objConn.State = ConnectionState.Open Then objConn.Close()
         End Try
         Try
@@ -123,7 +123,7 @@ Partial Public Class ImportDB
             If objConn.State = ConnectionState.Closed Then objConn.Open()
             filesql = "alter table ContenutoOrdinazione add column Prez3 double(19,4)"
             Dim myCommand As New MySql.Data.MySqlClient.MySqlCommand(filesql, objConn)
-            Dim reader As MySqlDataAdapter = myCommand.ExecuteScalar
+            myCommand.ExecuteScalar()
             If objConn.State = ConnectionState.Open Then objConn.Close()
         End Try
         Try
@@ -142,7 +142,7 @@ Partial Public Class ImportDB
             If objConn.State = ConnectionState.Closed Then objConn.Open()
             filesql = "alter table ContenutoPreventivo add column Prez3 double(19,4)"
             Dim myCommand As New MySql.Data.MySqlClient.MySqlCommand(filesql, objConn)
-            Dim reader As MySqlDataAdapter = myCommand.ExecuteScalar
+            myCommand.ExecuteScalar()
             If objConn.State = ConnectionState.Open Then objConn.Close()
         End Try
 
@@ -171,7 +171,7 @@ Partial Public Class ImportDB
             If objConn.State = ConnectionState.Closed Then objConn.Open()
             filesql = "alter table LentineScheda add column MaterialeD VARCHAR(255) DEFAULT ''"
             Dim myCommand As New MySql.Data.MySqlClient.MySqlCommand(filesql, objConn)
-            Dim reader As MySqlDataAdapter = myCommand.ExecuteScalar
+            myCommand.ExecuteScalar()
             ' An exception thrown inside the Catch block is not handled in this method and
             ' propagates to the caller.
             filesql = "alter table LentineScheda add column MaterialeS VARCHAR(255) DEFAULT ''"
@@ -211,7 +211,7 @@ Partial Public Class ImportDB
             filesql += " CampoA18 VARCHAR(50), CampoA19 VARCHAR(50), CampoA20 VARCHAR(50), CampoA21 VARCHAR(50), CampoA22 VARCHAR(50),"
             filesql += " CampoA23 VARCHAR(50), CampoA24 VARCHAR(50), CampoA25 VARCHAR(50), CampoA26 VARCHAR(50), CampoA27 VARCHAR(50))"
             Dim myCommand As New MySql.Data.MySqlClient.MySqlCommand(filesql, objConn)
-            Dim reader As MySqlDataAdapter = myCommand.ExecuteScalar
+            myCommand.ExecuteScalar()
 
             If objConn.State = ConnectionState.Open Then objConn.Close()
         End Try
@@ -246,7 +246,7 @@ Partial Public Class ImportDB
             filesql += "PuntiA6 int DEFAULT 0,PuntiA7 int DEFAULT 0,PuntiA8 int DEFAULT 0,PuntiA9 int DEFAULT 0,PuntiA10 int DEFAULT 0,"
             filesql += "Note1 VARCHAR(255),Note2 VARCHAR(255),Note3 VARCHAR(255),Note4 VARCHAR(255))"
             Dim myCommand As New MySql.Data.MySqlClient.MySqlCommand(filesql, objConn)
-            Dim reader As MySqlDataAdapter = myCommand.ExecuteScalar
+            myCommand.ExecuteScalar()
 
             If objConn.State = ConnectionState.Open Then objConn.Close()
         End Try

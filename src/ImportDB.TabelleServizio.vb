@@ -14,9 +14,7 @@ Partial Public Class ImportDB
         Dim reader As MySqlDataReader
         Dim Riga As Object
         Dim SQLCmd As MySqlCommand
-        Dim i3 As MySqlDataAdapter
         Dim SQLCmd1 As MySqlCommand
-        Dim i31 As MySqlDataAdapter
 
         ' Every method builds its connection from the login fields on Principale, so those boxes
         ' must be filled before any check runs. Connect Timeout is in seconds.
@@ -40,11 +38,11 @@ Partial Public Class ImportDB
             ' still created.
             query = "create table IF NOT EXISTS TabCodaCaricoCodBar (ID INTEGER NOT NULL AUTO_INCREMENT primary key, CODBAR VARCHAR(255), Modello VARCHAR(255), Colore VARCHAR(255), Prezzo double(19,2), Linea VARCHAR(255))"
             SQLCmd = New MySqlCommand(query, ConnessioneMySql)
-            i3 = SQLCmd.ExecuteScalar
+            SQLCmd.ExecuteScalar()
 
             query = "create table TabCodaStampaCodBar (ID INTEGER NOT NULL AUTO_INCREMENT primary key, CODBAR VARCHAR(255), Modello VARCHAR(255), Colore VARCHAR(255), Prezzo double(19,2), Linea VARCHAR(255),Pagina int, Riga int, Colonna int)"
             SQLCmd1 = New MySqlCommand(query, ConnessioneMySql)
-            i31 = SQLCmd1.ExecuteScalar
+            SQLCmd1.ExecuteScalar()
 
             If ConnessioneMySql.State = ConnectionState.Open Then ConnessioneMySql.Close()
         End Try
@@ -64,12 +62,8 @@ Partial Public Class ImportDB
         Dim SQLCommand2 As MySqlCommand
         Dim reader2 As MySqlDataReader
         Dim SQLCmd As MySqlCommand
-        Dim i3 As MySqlDataAdapter
         Dim Riga1 As Object
         Dim SQLCommand3 As MySqlCommand
-        Dim reader3 As MySqlDataReader
-        Dim SQLCmd1 As MySqlCommand
-        Dim i31 As MySqlDataAdapter
         Dim j As Integer
 
         ConnessioneMySql = New MySqlConnection("Data Source=" & Principale.TextBoxiIndirizzo.Text & ";Database=" & Principale.TextBoxiDatabase.Text & ";User=" & Principale.TextBoxiUser.Text & ";Password=" & Principale.TextBoxiPassword.Text & ";Connect Timeout=30;")
@@ -112,7 +106,7 @@ Partial Public Class ImportDB
                     SQLCommand3 = New MySqlCommand(query, ConnessioneMySql)
                     SQLCommand3.Parameters.AddWithValue("@Merce", righe.Rows(j).Item(0).ToString)
                     SQLCommand3.Parameters.AddWithValue("@ID", righe.Rows(j).Item(1).ToString)
-                    i31 = SQLCommand3.ExecuteScalar
+                    SQLCommand3.ExecuteScalar()
 
 
 
@@ -131,7 +125,7 @@ Partial Public Class ImportDB
             query = "alter table Materiale add column MerceDistinct int"
 
             SQLCmd = New MySqlCommand(query, ConnessioneMySql)
-            i3 = SQLCmd.ExecuteScalar
+            SQLCmd.ExecuteScalar()
 
             If ConnessioneMySql.State = ConnectionState.Open Then ConnessioneMySql.Close()
         End Try
@@ -149,9 +143,7 @@ Partial Public Class ImportDB
         Dim reader1 As MySqlDataReader
         Dim Riga1 As Object
         Dim SQLCmd As MySqlCommand
-        Dim i3 As MySqlDataAdapter
-        Dim SQCmd As MySqlCommand
-        Dim i32 As MySqlDataAdapter
+        Dim SQLCmd1 As MySqlCommand
 
         ConnessioneMySql = New MySqlConnection("Data Source=" & Principale.TextBoxiIndirizzo.Text & ";Database=" & Principale.TextBoxiDatabase.Text & ";User=" & Principale.TextBoxiUser.Text & ";Password=" & Principale.TextBoxiPassword.Text & ";Connect Timeout=30;")
         Try
@@ -179,11 +171,11 @@ Partial Public Class ImportDB
             If Riga1 = 0 Then
                 query = "DROP TABLE Table03RF"
                 SQLCmd = New MySqlCommand(query, ConnessioneMySql)
-                i3 = SQLCmd.ExecuteScalar
+                SQLCmd.ExecuteScalar()
 
                 query = "create table Table03RF (ID INTEGER NOT NULL AUTO_INCREMENT primary key, CODICE VARCHAR(255), CampoA1 VARCHAR(255), Note1 VARCHAR(255),Mod1 int)"
-                SQCmd = New MySqlCommand(query, ConnessioneMySql)
-                i32 = SQCmd.ExecuteScalar
+                SQLCmd1 = New MySqlCommand(query, ConnessioneMySql)
+                SQLCmd1.ExecuteScalar()
 
             End If
 
@@ -201,7 +193,6 @@ Partial Public Class ImportDB
         Dim reader As MySqlDataReader
         Dim Riga As Object
         Dim SQLCmd As MySqlCommand
-        Dim i3 As MySqlDataAdapter
 
         ConnessioneMySql = New MySqlConnection("Data Source=" & Principale.TextBoxiIndirizzo.Text & ";Database=" & Principale.TextBoxiDatabase.Text & ";User=" & Principale.TextBoxiUser.Text & ";Password=" & Principale.TextBoxiPassword.Text & ";Connect Timeout=30;")
         Try
@@ -219,7 +210,7 @@ Partial Public Class ImportDB
 
             query = "create table TORVALIOOpzioni (ID INTEGER NOT NULL AUTO_INCREMENT primary key, Descrizione VARCHAR(255), Stato1 VARCHAR(255), Stato2 VARCHAR(255), Stato3 VARCHAR(255), Valore1 int, Valore2 int, Valore3 double(19,4), Valore4 double(19,4), Data1 Date , Data2 Date , Data3 Date , Note1 TEXT)"
             SQLCmd = New MySqlCommand(query, ConnessioneMySql)
-            i3 = SQLCmd.ExecuteScalar
+            SQLCmd.ExecuteScalar()
 
             If ConnessioneMySql.State = ConnectionState.Open Then ConnessioneMySql.Close()
         End Try
@@ -235,7 +226,6 @@ Partial Public Class ImportDB
         Dim reader As MySqlDataReader
         Dim Riga As Object
         Dim SQLCmd As MySqlCommand
-        Dim i3 As MySqlDataAdapter
 
         ConnessioneMySql = New MySqlConnection("Data Source=" & Principale.TextBoxiIndirizzo.Text & ";Database=" & Principale.TextBoxiDatabase.Text & ";User=" & Principale.TextBoxiUser.Text & ";Password=" & Principale.TextBoxiPassword.Text & ";Connect Timeout=30;")
         Try
@@ -253,7 +243,7 @@ Partial Public Class ImportDB
 
             query = "alter table Table19 add column Clan TEXT"
             SQLCmd = New MySqlCommand(query, ConnessioneMySql)
-            i3 = SQLCmd.ExecuteScalar
+            SQLCmd.ExecuteScalar()
 
             If ConnessioneMySql.State = ConnectionState.Open Then ConnessioneMySql.Close()
         End Try
@@ -269,7 +259,6 @@ Partial Public Class ImportDB
         Dim reader As MySqlDataReader
         Dim Riga As Object
         Dim SQLCmd As MySqlCommand
-        Dim i3 As MySqlDataAdapter
 
         ConnessioneMySql = New MySqlConnection("Data Source=" & Principale.TextBoxiIndirizzo.Text & ";Database=" & Principale.TextBoxiDatabase.Text & ";User=" & Principale.TextBoxiUser.Text & ";Password=" & Principale.TextBoxiPassword.Text & ";Connect Timeout=30;")
         Try
@@ -287,7 +276,7 @@ Partial Public Class ImportDB
 
             query = "create table Table03RF (ID INTEGER NOT NULL AUTO_INCREMENT primary key, CODICE VARCHAR(255), CampoA1 VARCHAR(255), Note1 VARCHAR(255),Mod1 int)"
             SQLCmd = New MySqlCommand(query, ConnessioneMySql)
-            i3 = SQLCmd.ExecuteScalar
+            SQLCmd.ExecuteScalar()
 
             If ConnessioneMySql.State = ConnectionState.Open Then ConnessioneMySql.Close()
         End Try
@@ -306,13 +295,11 @@ Partial Public Class ImportDB
         Dim reader1 As MySqlDataReader
         Dim Riga1 As Object
         Dim SQLCmd As MySqlCommand
-        Dim i3 As MySqlDataAdapter
         Dim reader2 As MySqlDataReader
         Dim SQLCommand2 As MySqlCommand
         Dim i As Integer
         Dim DPS As String
         Dim ID As Integer
-        Dim PW As String
         Dim CarCr As String
         Dim CarNr As Object
         Dim CarCrN As String
@@ -381,7 +368,7 @@ Partial Public Class ImportDB
             ' own ID, one row per Utente ID.
             query = "create table TabPrivacy (ID int primary key, DPS text)"
             SQLCmd = New MySqlCommand(query, ConnessioneMySql)
-            i3 = SQLCmd.ExecuteScalar
+            SQLCmd.ExecuteScalar()
 
             If ConnessioneMySql.State = ConnectionState.Open Then ConnessioneMySql.Close()
         End Try
@@ -393,7 +380,6 @@ Partial Public Class ImportDB
         Dim reader As MySqlDataReader
         Dim Riga As Object
         Dim SQLCmd As MySqlCommand
-        Dim i3 As MySqlDataAdapter
 
         ConnessioneMySql = New MySqlConnection("Data Source=" & Principale.TextBoxiIndirizzo.Text & ";Database=" & Principale.TextBoxiDatabase.Text & ";User=" & Principale.TextBoxiUser.Text & ";Password=" & Principale.TextBoxiPassword.Text & ";Connect Timeout=30;")
         Try
@@ -411,7 +397,7 @@ Partial Public Class ImportDB
             ' ID has no AUTO_INCREMENT, so callers choose the row ID when inserting.
             query = "create table TABNumeroV (ID int primary key, NumeroV int)"
             SQLCmd = New MySqlCommand(query, ConnessioneMySql)
-            i3 = SQLCmd.ExecuteScalar
+            SQLCmd.ExecuteScalar()
 
             If ConnessioneMySql.State = ConnectionState.Open Then ConnessioneMySql.Close()
         End Try
@@ -424,10 +410,9 @@ Partial Public Class ImportDB
         Dim reader As MySqlDataReader
         Dim Riga As Object
         Dim SQLCmd As MySqlCommand
-        Dim i3 As MySqlDataAdapter
         Dim ig, im, ia As String
 
-        Dim pa, pm, pg As String
+        Dim pg As String
 
         ConnessioneMySql = New MySqlConnection("Data Source=" & Principale.TextBoxiIndirizzo.Text & ";Database=" & Principale.TextBoxiDatabase.Text & ";User=" & Principale.TextBoxiUser.Text & ";Password=" & Principale.TextBoxiPassword.Text & ";Connect Timeout=30;")
         Try
@@ -445,7 +430,7 @@ Partial Public Class ImportDB
             ' description starts at 00:00 and not OK.
             query = "create table Allarme (ID int primary key,Data1 Date ,Ora1 int default 0,Min1 int default 0,Descrizione TEXT, OK int default 0)"
             SQLCmd = New MySqlCommand(query, ConnessioneMySql)
-            i3 = SQLCmd.ExecuteScalar
+            SQLCmd.ExecuteScalar()
 
 
             ' Builds today's date as dd/mm/yyyy with two-digit day and month. For example, day 7
@@ -472,7 +457,6 @@ Partial Public Class ImportDB
         Dim reader As MySqlDataReader
         Dim Riga As Object
         Dim SQLCmd As MySqlCommand
-        Dim i3 As MySqlDataAdapter
 
         ConnessioneMySql = New MySqlConnection("Data Source=" & Principale.TextBoxiIndirizzo.Text & ";Database=" & Principale.TextBoxiDatabase.Text & ";User=" & Principale.TextBoxiUser.Text & ";Password=" & Principale.TextBoxiPassword.Text & ";Connect Timeout=30;")
         Try
@@ -489,7 +473,7 @@ Partial Public Class ImportDB
             ' ID has no AUTO_INCREMENT, so each URL/Nome row must be inserted with an explicit ID.
             query = "create table TABAGG (ID int primary key ,URL TEXT, Nome VARCHAR(255))"
             SQLCmd = New MySqlCommand(query, ConnessioneMySql)
-            i3 = SQLCmd.ExecuteScalar
+            SQLCmd.ExecuteScalar()
 
             If ConnessioneMySql.State = ConnectionState.Open Then ConnessioneMySql.Close()
         End Try

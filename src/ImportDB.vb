@@ -26,7 +26,7 @@ Partial Public Class ImportDB
     ''' <summary>
     ''' This is read once when the form is created, so later edits to TextBox2 are not seen.
     ''' </summary>
-    Dim numtel As String = Principale.TextBox2.Text.ToString
+    Dim numtel As String = Principale.TextBox2.Text
     Dim durataDEMO As Integer = 60
     Dim PRIMO As Integer = 1
 
@@ -198,7 +198,6 @@ Partial Public Class ImportDB
         Dim Linea As String
         Dim Legg As StreamReader
         Dim ordine As MySqlCommand
-        Dim adapter As MySqlDataAdapter
         Dim NonImportati As Integer = 0
         Dim Errore As String = ""
 
@@ -229,7 +228,7 @@ Partial Public Class ImportDB
                     ' A failing INSERT does not stop the loop: the failures are counted and told
                     ' at the end.
                     Try
-                        adapter = ordine.ExecuteScalar()
+                        ordine.ExecuteScalar()
                     Catch ex As Exception
                         NonImportati += 1
                         Errore = ex.Message

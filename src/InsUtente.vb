@@ -17,7 +17,7 @@ Public Class InsUtente
         cmd.Parameters.AddWithValue("?", TextBox1.Text.Trim)
         cmd.Parameters.AddWithValue("?", TextBox2.Text.Trim)
         cmd.Parameters.AddWithValue("?", TextBox3.Text)
-        Dim dat As OleDbDataAdapter = cmd.ExecuteScalar
+        cmd.ExecuteScalar()
         Dim cmdID As OleDbCommand = New OleDbCommand("SELECT max(ID) FROM Utente", objConnection)
         Principale.TextBoxID.Text = cmdID.ExecuteScalar.ToString
         Principale.TextBox6.Text = TextBox1.Text.Trim
