@@ -118,7 +118,7 @@ Partial Public Class Principale
 
             Dim dataReader As OleDbDataReader = cmd.ExecuteReader
             dataReader.Read()
-            Dim name = dataReader(0)
+            Dim NumeroRighe = dataReader(0)
 
             'Chiudo Dataread e connessione
             dataReader.Close()
@@ -130,15 +130,14 @@ Partial Public Class Principale
             If objconnection.State = ConnectionState.Closed Then
                 objconnection.Open()
             End If
-            Dim oleDbAdapter As OleDbDataAdapter
 
             query = "create table TABNumeroAssistenza (ID int primary key, NumeroAssistenza int)"
             Dim voidQuery As OleDbCommand = New OleDbCommand(query, objconnection)
-            oleDbAdapter = voidQuery.ExecuteScalar()
+            voidQuery.ExecuteScalar()
 
             query = "INSERT INTO TABNumeroAssistenza (ID,NumeroAssistenza) VALUES (0,1000000)"
             voidQuery = New OleDbCommand(query, objconnection)
-            oleDbAdapter = voidQuery.ExecuteScalar()
+            voidQuery.ExecuteScalar()
 
             If objconnection.State = ConnectionState.Open Then
                 objconnection.Close()
@@ -159,7 +158,7 @@ Partial Public Class Principale
 
             Dim dataReader As OleDbDataReader = cmd.ExecuteReader
             dataReader.Read()
-            Dim name = dataReader(0)
+            Dim NumeroRighe = dataReader(0)
 
             'Chiudo Dataread e connessione
             dataReader.Close()
@@ -171,15 +170,14 @@ Partial Public Class Principale
             If objconnection.State = ConnectionState.Closed Then
                 objconnection.Open()
             End If
-            Dim oleDbAdapter As OleDbDataAdapter
 
             query = "create table TABAGG (ID int primary key ,URL MEMO, Nome text(255))"
             Dim voidQuery As OleDbCommand = New OleDbCommand(query, objconnection)
-            oleDbAdapter = voidQuery.ExecuteScalar()
+            voidQuery.ExecuteScalar()
 
             query = "INSERT INTO TABAGG (ID,URL ,Nome) VALUES (0,'http://www.vendor.example/public/Software/EvlaLio/TORVALIO%20Uffici%20PA.exe','TORVALIO Uffici PA')"
             voidQuery = New OleDbCommand(query, objconnection)
-            oleDbAdapter = voidQuery.ExecuteScalar()
+            voidQuery.ExecuteScalar()
 
             If objconnection.State = ConnectionState.Open Then
                 objconnection.Close()
@@ -201,7 +199,7 @@ Partial Public Class Principale
 
             Dim dataReader As OleDbDataReader = cmd.ExecuteReader
             dataReader.Read()
-            Dim name = dataReader(0)
+            Dim NumeroRighe = dataReader(0)
 
             'Chiudo Dataread e connessione
             dataReader.Close()
@@ -213,15 +211,14 @@ Partial Public Class Principale
             If objConnection.State = ConnectionState.Closed Then
                 objConnection.Open()
             End If
-            Dim oleDbAdapter As OleDbDataAdapter
 
             query = "create table AggiornamentiV (ID int primary key, Numero int)"
             Dim voidQuery As OleDbCommand = New OleDbCommand(query, objConnection)
-            oleDbAdapter = voidQuery.ExecuteScalar()
+            voidQuery.ExecuteScalar()
 
             query = "INSERT INTO AggiornamentiV (ID,Numero) values (1,0)"
             voidQuery = New OleDbCommand(query, objConnection)
-            oleDbAdapter = voidQuery.ExecuteScalar()
+            voidQuery.ExecuteScalar()
 
             If objConnection.State = ConnectionState.Open Then
                 objConnection.Close()
@@ -241,7 +238,7 @@ Partial Public Class Principale
 
             Dim dataReader As OleDbDataReader = cmd.ExecuteReader
             dataReader.Read()
-            Dim name = dataReader(0)
+            Dim NumeroRighe = dataReader(0)
 
             'Chiudo Dataread e connessione
             dataReader.Close()
@@ -253,11 +250,10 @@ Partial Public Class Principale
             If objconnection.State = ConnectionState.Closed Then
                 objconnection.Open()
             End If
-            Dim oleDbAdapter As OleDbDataAdapter
 
             query = "create table TABNumeroV (ID int primary key, NumeroV int)"
             Dim voidQuery As OleDbCommand = New OleDbCommand(query, objconnection)
-            oleDbAdapter = voidQuery.ExecuteScalar()
+            voidQuery.ExecuteScalar()
 
             If objconnection.State = ConnectionState.Open Then
                 objconnection.Close()
@@ -278,13 +274,12 @@ Partial Public Class Principale
             Dim cmd As OleDbCommand = New OleDbCommand(query, objconnection)
             Dim dataReader As OleDbDataReader = cmd.ExecuteReader
             dataReader.Read()
-            Dim name = dataReader(0)
+            Dim NumeroRighe = dataReader(0)
             dataReader.Close()
-            If name = 0 Then
+            If NumeroRighe = 0 Then
                 query = "INSERT INTO Table19 (CODICE,CampoA1,CampoA2,CampoA3,CampoA4,CampoA5,CampoA6) VALUES ('MOD2','','','','','','')"
                 Dim voidQuery As OleDbCommand = New OleDbCommand(query, objconnection)
-                Dim oleDbAdapter As OleDbDataAdapter
-                oleDbAdapter = voidQuery.ExecuteScalar()
+                voidQuery.ExecuteScalar()
             End If
             If objconnection.State = ConnectionState.Open Then
                 objconnection.Close()
@@ -362,7 +357,7 @@ Partial Public Class Principale
         TCP00.DownloadFile(sURL, Application.StartupPath & "\MySql.Data.dll")
     End Sub
 #End Region
-#Region "C0ntrolla se esiste lo Sfondo"
+#Region "Controlla se esiste lo Sfondo"
     Private Sub ControlloSfondo()
         Dim Query As String
         On Error GoTo L0
@@ -372,9 +367,9 @@ Partial Public Class Principale
 
         Dim dataReader As OleDbDataReader = cmd.ExecuteReader
         dataReader.Read()
-        Dim name = dataReader(0) 'Mi salvo il numero di righe
+        Dim NumeroRighe = dataReader(0) 'Mi salvo il numero di righe
         dataReader.Close()
-        If name > 0 Then
+        If NumeroRighe > 0 Then
             Query = "SELECT CampoA1,CampoA2 FROM Table19 WHERE CODICE='Sfondo'"
             Dim cmd1 As OleDbCommand = New OleDbCommand(Query, objConnection)
 
@@ -461,21 +456,21 @@ L0:
         Dim wClient = New WebClient()
 
         Try
-            Dim TesooTxtTXT As String = System.Text.Encoding.ASCII.GetString(wClient.DownloadData(New Uri(sURL))) ' eleggo il contenuto del file come un testo qualunque NON scaricarlo...
-            Dim SeparatorQuaCapo(0) As String
-            SeparatorQuaCapo(0) = vbCrLf
-            Dim TesoSplittato As String() = TesooTxtTXT.Split(SeparatorQuaCapo, System.StringSplitOptions.RemoveEmptyEntries)
+            Dim TestoTxt As String = System.Text.Encoding.ASCII.GetString(wClient.DownloadData(New Uri(sURL))) ' eleggo il contenuto del file come un testo qualunque NON scaricarlo...
+            Dim SeparatoreACapo(0) As String
+            SeparatoreACapo(0) = vbCrLf
+            Dim TestoSplittato As String() = TestoTxt.Split(SeparatoreACapo, System.StringSplitOptions.RemoveEmptyEntries)
 
-            If NumeroVagg < Int(Int(TesoSplittato(0).ToString)) Then
+            If NumeroVagg < Int(TestoSplittato(0)) Then
                 ConnessioneInternet()
                 If Connessione And (StatoInternet And 3) <> 0 Then
                     If BackgroundWorker2.IsBusy = False Then
                         BackgroundWorker2.RunWorkerAsync()
                     End If
                     'Registrato solo quando l'aggiornamento parte: altrimenti si riprova al prossimo avvio
-                    MODVaggDB(Int(Int(TesoSplittato(0).ToString)))
+                    MODVaggDB(Int(TestoSplittato(0)))
                 Else
-                    MsgBox("ATTENZIONE!!!" & vbCr & "Impossibile trovare il file Aggiornamenti" & vbCr & "La funzione Aggiornamento sarà inattiva." & vbCr & vbCr & "Per risolvere il problema collegare i pc ad internet e riavviare il software." & vbCr & "oppure contattare il fornitore al numero 0999/123456", 16)
+                    MsgBox("ATTENZIONE!!!" & vbCr & "Impossibile trovare il file Aggiornamenti" & vbCr & "La funzione Aggiornamento sarà inattiva." & vbCr & vbCr & "Per risolvere il problema collegare i pc ad internet e riavviare il software." & vbCr & "oppure contattare il fornitore al numero 0999/123456", MsgBoxStyle.Critical)
                     AggiornamentoSoftwareToolStripMenuItem.Enabled = False
                 End If
                 Exit Sub
@@ -489,7 +484,7 @@ L0:
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Dim Query = "UPDATE AggiornamentiV SET Numero=" & NewNumV & " WHERE ID=1" 'Aggiorna il valore emnte
             Dim cmd As OleDbCommand = New OleDbCommand(Query, objConnection)
-            Dim dataReader As OleDbDataAdapter = cmd.ExecuteScalar
+            cmd.ExecuteScalar()
             If objConnection.State = ConnectionState.Open Then objConnection.Close()
         Catch ex As Exception
 
@@ -507,13 +502,13 @@ L0:
         Dim wClient = New WebClient()
 
         Try
-            Dim TesooTxtTXT As String = System.Text.Encoding.ASCII.GetString(wClient.DownloadData(New Uri(sURL))) ' eleggo il contenuto del file come un testo qualunque NON scaricarlo...
-            Dim SeparatorQuaCapo(0) As String
-            SeparatorQuaCapo(0) = vbCrLf
-            Dim TesoSplittato As String() = TesooTxtTXT.Split(SeparatorQuaCapo, System.StringSplitOptions.RemoveEmptyEntries)
+            Dim TestoTxt As String = System.Text.Encoding.ASCII.GetString(wClient.DownloadData(New Uri(sURL))) ' eleggo il contenuto del file come un testo qualunque NON scaricarlo...
+            Dim SeparatoreACapo(0) As String
+            SeparatoreACapo(0) = vbCrLf
+            Dim TestoSplittato As String() = TestoTxt.Split(SeparatoreACapo, System.StringSplitOptions.RemoveEmptyEntries)
 
-            If NumeroV < Int(TesoSplittato(0).ToString) Then
-                If MsgBox("State utilizzando la versione " & (6 + NumeroV.ToString().Substring(3, 1)) & "." & NumeroV.ToString().Substring(4, 1) & "." & NumeroV.ToString().Substring(5, 2) & " " & vbCrLf & "E' disponibile l'aggiornamento alla versione " & (6 + TesoSplittato(0).Substring(3, 1)) & "." & TesoSplittato(0).Substring(4, 1) & "." & TesoSplittato(0).Substring(5, 2) & " " & vbCrLf & "Si desidera aggiornare il software ora?", 4) = 6 Then
+            If NumeroV < Int(TestoSplittato(0)) Then
+                If MsgBox("State utilizzando la versione " & (6 + NumeroV.ToString().Substring(3, 1)) & "." & NumeroV.ToString().Substring(4, 1) & "." & NumeroV.ToString().Substring(5, 2) & " " & vbCrLf & "E' disponibile l'aggiornamento alla versione " & (6 + TestoSplittato(0).Substring(3, 1)) & "." & TestoSplittato(0).Substring(4, 1) & "." & TestoSplittato(0).Substring(5, 2) & " " & vbCrLf & "Si desidera aggiornare il software ora?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     AutoAGG()
                 End If
             End If
@@ -549,7 +544,7 @@ L0:
 #Region "Controlla su tabella Numero Versione nuova se è già stato fatto l'update"
     Private Sub ControlloNumeroV()
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
-        Dim Query As Object
+        Dim Query As String
         Query = "SELECT count(*) FROM TABNumeroV"
         Dim cmd As OleDbCommand = New OleDbCommand(Query, objConnection)
         Dim dataReader As OleDbDataReader = cmd.ExecuteReader
@@ -559,15 +554,14 @@ L0:
         If tnumero = 0 Then
             Query = "INSERT INTO TABNumeroV (ID,NumeroV ) VALUES (0," & NumeroV & ")" 'Inserisco il dato nel DB
             Dim voidQuery As OleDbCommand = New OleDbCommand(Query, objConnection)
-            Dim oleDbAdapter As OleDbDataAdapter
-            oleDbAdapter = voidQuery.ExecuteScalar
+            voidQuery.ExecuteScalar()
         Else
             Query = "SELECT NumeroV FROM TABNumeroV WHERE ID=0"
-            Dim v1 As OleDbCommand = New OleDbCommand(Query, objConnection)
-            Dim d1 As OleDbDataReader = v1.ExecuteReader
-            d1.Read()
-            Dim Vp = d1(0)
-            d1.Close()
+            Dim cmd1 As OleDbCommand = New OleDbCommand(Query, objConnection)
+            Dim dataReader1 As OleDbDataReader = cmd1.ExecuteReader
+            dataReader1.Read()
+            Dim Vp = dataReader1(0)
+            dataReader1.Close()
             If Vp > NumeroV Then
                 If MsgBox("ATTENZIONE!!!" & vbCr & "Si consiglia di aggiornare la versione del software prima di continuare." & vbCr & vbCr & "Aggiornare automaticamente ora?", MsgBoxStyle.YesNo, "Sincronizzazione Agfgionramenti per uso di rete") = MsgBoxResult.Yes Then
                     'Controllo e aggiorno in automatico
@@ -599,9 +593,8 @@ L0:
             ElseIf Vp < NumeroV Then
                 'Aggiorna Pc1 col valore di PC2
                 Query = "UPDATE TABNumeroV SET NumeroV=" & NumeroV & " WHERE ID=0" 'Aggiorna il valore attuale della versione
-                Dim v2 As OleDbCommand = New OleDbCommand(Query, objConnection)
-                Dim d2 As OleDbDataAdapter
-                d2 = v2.ExecuteScalar
+                Dim cmd2 As OleDbCommand = New OleDbCommand(Query, objConnection)
+                cmd2.ExecuteScalar()
             End If
         End If
         If objConnection.State = ConnectionState.Open Then objConnection.Close()

@@ -64,8 +64,8 @@ L0:
         End If
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
-            Dim Riga As String = Application.StartupPath & "\Error.log"
-            IO.File.AppendAllText(Riga, DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+            Dim percorso As String = Application.StartupPath & "\Error.log"
+            IO.File.AppendAllText(percorso, DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         Else
             Exit Sub
         End If
@@ -96,7 +96,7 @@ L0:
             strSQL = "UPDATE Utente SET Attivo='SI' WHERE ID = ?"
             Dim objCommand As OleDbCommand = New OleDbCommand(strSQL, objConnection)
             objCommand.Parameters.AddWithValue("?", DataGridView1.Item(0, DataGridView1.CurrentRow.Index).Value)
-            Dim objReader As OleDbDataAdapter = objCommand.ExecuteScalar()
+            objCommand.ExecuteScalar()
 
             'Inserisco in Personale
             strSQL = "INSERT INTO Personale (CF,Impiegato,UfficioID,UtenteID,Livello,Nota) VALUES "
@@ -107,8 +107,8 @@ L0:
             objCommand1.Parameters.AddWithValue("?", objReader0.Item(1).ToString)
             ' Keeps the first ten characters, which is the whole date only when the culture's
             ' short date is ten long, as in dd/MM/yyyy.
-            objCommand1.Parameters.AddWithValue("?", "Riattivato in data " & Date.Today.Date.ToString.Substring(0, 10))
-            Dim objReader1 As OleDbDataAdapter = objCommand1.ExecuteScalar()
+            objCommand1.Parameters.AddWithValue("?", "Riattivato in data " & Date.Today.ToString.Substring(0, 10))
+            objCommand1.ExecuteScalar()
 
             'Scrivo in Operazioni
             Dim Utente As String
@@ -122,7 +122,7 @@ L0:
             objCommand2.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
             objCommand2.Parameters.AddWithValue("?", "L'Utente con username: " & Imp & " è stato riattivato")
             objCommand2.Parameters.AddWithValue("?", Utente)
-            Dim objReader2 As OleDbDataAdapter = objCommand2.ExecuteScalar()
+            objCommand2.ExecuteScalar()
 
             'Chiudo
             objReader0.Close()
