@@ -12,7 +12,7 @@ Public Class Backup
         ' Err.Number tells the two apart.
         On Error GoTo Err_
         Dim str1 As String
-        Dim str As String
+        Dim nomeCopia As String
         Dim strCMD As String
         ' Only a folder chosen with OK lets the export go on.
         If FolderBrowserDialog1.ShowDialog() = DialogResult.OK And FolderBrowserDialog1.SelectedPath <> "" Then
@@ -38,9 +38,9 @@ Public Class Backup
                         MsgBox("Impossibile trovare il file" & vbCrLf & Application.StartupPath & "\mysqldump.exe!!!", MsgBoxStyle.Critical)
                     End If
                     ' Now is read again, so this name can differ from the .sql name by a second.
-                    str = "\Database" & DateTime.Now.Year.ToString & DateTime.Now.Month.ToString & DateTime.Now.Day.ToString & DateTime.Now.Hour.ToString & DateTime.Now.Minute.ToString & DateTime.Now.Second.ToString & ".mdb"
+                    nomeCopia = "\Database" & DateTime.Now.Year.ToString & DateTime.Now.Month.ToString & DateTime.Now.Day.ToString & DateTime.Now.Hour.ToString & DateTime.Now.Minute.ToString & DateTime.Now.Second.ToString & ".mdb"
                     If System.IO.File.Exists(Principale.TextBox5.Text) = True Then
-                        System.IO.File.Copy(Principale.TextBox5.Text, FolderBrowserDialog1.SelectedPath & str)
+                        System.IO.File.Copy(Principale.TextBox5.Text, FolderBrowserDialog1.SelectedPath & nomeCopia)
                     Else
                         MsgBox("Attenzione il file locale da esportare è stato rimosso!!!", MsgBoxStyle.Critical)
                     End If

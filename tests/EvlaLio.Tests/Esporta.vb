@@ -53,6 +53,17 @@ Public Class Esporta
     End Sub
 
     <Fact>
+    Public Sub UnaCopiaNonRiuscitaVieneDetta()
+        Programma.Installa(Programma.Amministratore)
+        Using programma As New Programma
+            Dim backup = AvviaEsporta(programma)
+            programma.ScegliCartella(backup.FolderBrowserDialog1, Programma.NuovaCartella() & "/rimossa")
+            Assert.StartsWith("Unexpected error 76 in Form Backup", programma.Rispondi("OK"))
+            Assert.Equal(0, programma.Principale.OneSave)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SenzaCartellaItemLoDiceENonCopiaImmagini()
         Programma.Installa(Programma.Amministratore)
         Immagini(False)
