@@ -213,7 +213,7 @@ Partial Public Class ImportDB
             Do While Not Linea Is Nothing
                 ' Only INSERT lines run. CREATE, DROP, SET and any line mentioning `Comuni` are
                 ' skipped.
-                If (Linea.Contains("INSERT INTO ") Or Linea.Contains("INSERT INTO ")) And Not Linea.Contains("`Comuni`") Then
+                If Linea.Contains("INSERT INTO ") And Not Linea.Contains("`Comuni`") Then
                     Comando = Comando & Linea
                     ' A statement ends at the first line containing ";", even one inside a quoted
                     ' value. Lines are joined with no separator.
