@@ -23,7 +23,7 @@ Partial Public Class Principale
     Friend WithEvents BackgroundWorker2 As System.ComponentModel.BackgroundWorker
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents Timer2 As System.Windows.Forms.Timer
-    Public WithEvents TCP00 As System.Net.WebClient
+    Public WithEvents ClientScaricamenti As System.Net.WebClient
     Public OneSave As Integer
 
     Private Declare Function InternetGetConnectedState Lib "wininet.dll" (ByRef lpdwFlags As Integer, ByVal dwReserved As Integer) As Boolean
@@ -31,7 +31,7 @@ Partial Public Class Principale
     Private Sub Principale_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'TextBox5 e le impostazioni vengono dai controlli di avvio (My.Application Startup)
         objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
-        TCP00 = New WebClient()
+        ClientScaricamenti = New WebClient()
         'Versione nella forma di 7 cifre che CercaAGG mostra: 6.1.05 diventa 1000105
         Dim versione As Version = GetType(Principale).Assembly.GetName().Version
         NumeroV = 1000000 + (versione.Major - 6) * 1000 + versione.Minor * 100 + versione.Build
@@ -354,7 +354,7 @@ Partial Public Class Principale
     Private Sub download1()
         Dim sURL As String
         sURL = ConfigurationManager.AppSettings("SitoFornitore") & "/public/Software/MySql.Data.dll"
-        TCP00.DownloadFile(sURL, Application.StartupPath & "\MySql.Data.dll")
+        ClientScaricamenti.DownloadFile(sURL, Application.StartupPath & "\MySql.Data.dll")
     End Sub
 #End Region
 #Region "Controlla se esiste lo Sfondo"
@@ -406,7 +406,7 @@ L0:
     End Sub
 #End Region
 #Region "Download_mysqldump.exe"
-    'Un solo scaricamento alla volta su TCP00: mysqldump.exe dopo MySql.Data.dll
+    'Un solo scaricamento alla volta su ClientScaricamenti: mysqldump.exe dopo MySql.Data.dll
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         ControlloMysqldump()
     End Sub
@@ -425,7 +425,7 @@ L0:
     Private Sub download7()
         Dim sURL As String
         sURL = ConfigurationManager.AppSettings("SitoFornitore") & "/public/Software/mysqldump.exe"
-        TCP00.DownloadFile(sURL, Application.StartupPath & "\mysqldump.exe")
+        ClientScaricamenti.DownloadFile(sURL, Application.StartupPath & "\mysqldump.exe")
     End Sub
 #End Region
     Private Sub Principale_Shown(sender As Object, e As EventArgs) Handles Me.Shown
