@@ -325,7 +325,8 @@ Partial Public Class Principale
     End Function
     Private Sub ConnessioneInternet()
         Dim statoConnessione As Integer
-        Connessione = InternetGetConnectedState(statoConnessione, 0)
+        'Collegato via modem (1) o via LAN (2)
+        Connessione = InternetGetConnectedState(statoConnessione, 0) And (statoConnessione And 3) <> 0
         StatoInternet = statoConnessione
     End Sub
 #End Region
@@ -335,8 +336,7 @@ Partial Public Class Principale
             'Altrimenti non dovrebbe fare nulla
         Else
             ConnessioneInternet()
-            'Collegato via modem (1) o via LAN (2)
-            If Connessione And (StatoInternet And 3) <> 0 Then
+            If Connessione Then
                 If BackgroundWorker1.IsBusy = False Then
                     BackgroundWorker1.RunWorkerAsync()
                 End If
@@ -391,7 +391,6 @@ Partial Public Class Principale
         Else
             Me.BackgroundImage = ArcImg.PictureBox8.Image
         End If
-        If objConnection.State = ConnectionState.Open Then objConnection.Close()
 L0:
         If objConnection.State = ConnectionState.Open Then objConnection.Close()
         If Err.Number <> 0 Then
@@ -413,7 +412,7 @@ L0:
     Private Sub ControlloMysqldump()
         If TextBoxiSystem.Text = "1" And Not File.Exists(Application.StartupPath & "\mysqldump.exe") Then
             ConnessioneInternet()
-            If Connessione And (StatoInternet And 3) <> 0 And BackgroundWorker7.IsBusy = False Then
+            If Connessione And BackgroundWorker7.IsBusy = False Then
                 BackgroundWorker7.RunWorkerAsync()
             End If
         End If
@@ -463,7 +462,7 @@ L0:
 
             If NumeroVagg < Int(TestoSplittato(0)) Then
                 ConnessioneInternet()
-                If Connessione And (StatoInternet And 3) <> 0 Then
+                If Connessione Then
                     If BackgroundWorker2.IsBusy = False Then
                         BackgroundWorker2.RunWorkerAsync()
                     End If
